@@ -1,0 +1,54 @@
+Partial Class formMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblHelipad2 As Label
+    Friend WithEvents picHeli2F As PictureBox
+    Friend WithEvents picHeli2E As PictureBox
+    Friend WithEvents picHeli2D As PictureBox
+    Friend WithEvents picHeli2C As PictureBox
+    Friend WithEvents picHeli2B As PictureBox
+    Friend WithEvents picHeli2A As PictureBox
+    Friend WithEvents picHeli29 As PictureBox
+    Friend WithEvents picHeli28 As PictureBox
+    Friend WithEvents picHeli27 As PictureBox
+    Friend WithEvents picHeli26 As PictureBox
+    Friend WithEvents picHeli25 As PictureBox
+    Friend WithEvents picHeli24 As PictureBox
+    Friend WithEvents picHeli23 As PictureBox
+    Friend WithEvents picHeli22 As PictureBox
+    Friend WithEvents picHeli21 As PictureBox
+    Friend WithEvents picHeli20 As PictureBox
+    Friend WithEvents picHeli1F As PictureBox
+    Friend WithEvents picHeli1E As PictureBox
+    Friend WithEvents picHeli1D As PictureBox
+    Friend WithEvents picHeli1C As PictureBox
+    Friend WithEvents picHeli1B As PictureBox
+    Friend WithEvents picHeli1A As PictureBox
+    Friend WithEvents picHeli19 As PictureBox
+    Friend WithEvents picHeli18 As PictureBox
+    Friend WithEvents picHeli17 As PictureBox
+    Friend WithEvents picHeli16 As PictureBox
+    Friend WithEvents picHeli15 As PictureBox
+    Friend WithEvents picHeli14 As PictureBox
+    Friend WithEvents picHeli13 As PictureBox
+    Friend WithEvents picHeli12 As PictureBox
+    Friend WithEvents picHeli11 As PictureBox
+    Friend WithEvents picHeli10 As PictureBox
+    Friend WithEvents picHeli0F As PictureBox
+    Friend WithEvents picHeli0E As PictureBox
+    Friend WithEvents picHeli0D As PictureBox
+    Friend WithEvents picHeli0C As PictureBox
+    Friend WithEvents picHeli0B As PictureBox
+    Friend WithEvents picHeli0A As PictureBox
+    Friend WithEvents picHeli09 As PictureBox
+    Friend WithEvents picHeli08 As PictureBox
+    Friend WithEvents picHeli07 As PictureBox
+    Friend WithEvents picHeli06 As PictureBox
+    Friend WithEvents picHeli05 As PictureBox
+    Friend WithEvents picHeli04 As PictureBox
+    Friend WithEvents picHeli03 As PictureBox
+    Friend WithEvents picHeli02 As PictureBox
+    Friend WithEvents picHeli01 As PictureBox
+    Friend WithEvents picHeli00 As PictureBox
+    Friend WithEvents cmbHelipadScreenEnd As ComboBox
+End Class

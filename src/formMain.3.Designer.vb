@@ -1,0 +1,57 @@
+Partial Class formMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmbHelipadScreenStart As System.Windows.Forms.ComboBox
+    Friend WithEvents lblScreenEnd As System.Windows.Forms.Label
+    Friend WithEvents lblScreenStart As System.Windows.Forms.Label
+    Friend WithEvents lblHelipadScreen As System.Windows.Forms.Label
+    Friend WithEvents lblF2BG As System.Windows.Forms.Label
+    Friend WithEvents picF2BG0F As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG0E As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG0D As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG0C As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG0B As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG0A As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG09 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG08 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG07 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG06 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG05 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG04 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG03 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG02 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG01 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2BG00 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblF2Sprite As System.Windows.Forms.Label
+    Friend WithEvents picF2Sprite0F As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite0E As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite0D As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite0C As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite0B As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite0A As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite09 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite08 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite07 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite06 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite05 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite04 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite03 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite02 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite01 As System.Windows.Forms.PictureBox
+    Friend WithEvents picF2Sprite00 As System.Windows.Forms.PictureBox
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents grpSelection As System.Windows.Forms.GroupBox
+    Friend WithEvents grpOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents chkGridLines As System.Windows.Forms.CheckBox
+    Friend WithEvents mnu As System.Windows.Forms.MenuStrip
+    Friend WithEvents tsmFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmFileSaveas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblObjectY As System.Windows.Forms.Label
+    Friend WithEvents lblObjectX As System.Windows.Forms.Label
+    Friend WithEvents lblObjectYLabel As System.Windows.Forms.Label
+    Friend WithEvents lblObjectXLabel As System.Windows.Forms.Label
+    Friend WithEvents lblOddY As System.Windows.Forms.Label
+End Class
