@@ -6,12 +6,12 @@ Partial Public Class formMain
 
 #Region "Form"
 
-    Private Sub formMain_Load(sender As Object, e As EventArgs)
+    Private Sub formMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         Initialize()
         OpenROM()
     End Sub
 
-    Private Sub formMain_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub formMain_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
 
         If e.Delta < 0 Then
             'scroll down
@@ -23,7 +23,7 @@ Partial Public Class formMain
 
     End Sub
 
-    Private Sub formMain_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub formMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If mbolNotSaved Then
             Dim ret As MsgBoxResult = MsgBox("The ROM file may have changed but has not been saved.  Are you sure you want to quit?", MsgBoxStyle.YesNo)
             If ret = MsgBoxResult.No Then
@@ -210,6 +210,16 @@ Partial Public Class formMain
 
 #End Region
 
+
+    ''' <summary>
+    ''' The tile sheet is 8 tiles of 32 pixels across, so the click (96, 64) picks tile 19.
+    ''' </summary>
+    Private Sub picTile_MouseDown(sender As Object, e As MouseEventArgs) Handles picTile.MouseDown
+        Dim intTile As Integer = CInt(Int(e.X / 32) + Int(e.Y / 32) * 8)
+
+        picSelected.Image = ImageSubset(CType(picTile.Image, Bitmap), New Rectangle(0, 0, 32, 32), New Rectangle((intTile Mod 8) * 32, CInt(Int(intTile / 8)) * 32, 32, 32))
+        picSelected.Tag = "TILE," & intTile
+    End Sub
 
 #Region "Object"
 

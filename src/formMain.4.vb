@@ -115,7 +115,7 @@ Partial Public Class formMain
 
                     End If
                     For intTilePixelColumn = 0 To 7
-                        intColumn = intTileBlockColumn Mod 8 * 32 + intTileBlockRow Mod 4 * 8 + intTilePixelColumn
+                        intColumn = (intTileBlockColumn Mod 8) * 32 + (intTileBlockRow Mod 4) * 8 + intTilePixelColumn
                         ' Large tiles are 32x32 pixels and are placed from the bottom up: block
                         ' rows 0-3 go to the lowest 8-pixel band and rows 12-15 to the top.
                         ' Example: column 9, block row 5, pixel row 1 gives Int(9/8)*32 +
@@ -233,7 +233,7 @@ Partial Public Class formMain
 
                     End If
                     For intTilePixelColumn = 0 To 7
-                        intColumn = intTileBlockColumn Mod 8 * 32 + intTileBlockRow Mod 4 * 8 + intTilePixelColumn
+                        intColumn = (intTileBlockColumn Mod 8) * 32 + (intTileBlockRow Mod 4) * 8 + intTilePixelColumn
                         intRow = Int(intTileBlockColumn / 8) * 32 + Int((15 - intTileBlockRow) / 4) * 8 + intTilePixelRow
 
                         bytTileCalcAddress = mabytFileData(gacintLevelLargeTileDefinitionAddress(bytLargeTileCalcAddress) + longImageIndex - intLargeTileCalcAddress) * 16
@@ -536,6 +536,29 @@ Partial Public Class formMain
 
         Next
 
+    End Sub
+
+    Private Sub SaveROM()
+        WritePaletteData()
+        PackContiguousLevelDatatoROM()
+        SortAndPackObjectAndScreenAddressDatatoROM()
+        File.WriteAllBytes(mstrROMFilePath, mabytFileData)
+        mbolNotSaved = False
+        ' The objects were sorted by Y, so the object list is redrawn in its new order.
+        radLevel_Changed(gintLevel)
+    End Sub
+
+    Private Sub SaveROMAs()
+        Dim dlgSaveFile As New SaveFileDialog
+
+        dlgSaveFile.Filter = "NES Files|*.NES"
+        dlgSaveFile.ShowDialog()
+
+        If (dlgSaveFile.FileName <> "") Then
+            Me.Text = "Jackal Level Editor   v:" & Application.ProductVersion & Space(20) & "ROM: " & dlgSaveFile.FileName
+            mstrROMFilePath = dlgSaveFile.FileName
+            SaveROM()
+        End If
     End Sub
 
     Private Sub OpenROM()

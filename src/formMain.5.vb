@@ -30,6 +30,28 @@ Partial Public Class formMain
         sbolOldValue = New Boolean() {radLevel1.Checked, radLevel2.Checked, radLevel3.Checked, radLevel4.Checked, radLevel5.Checked, radLevel6.Checked}
     End Sub
 
+    ''' <summary>
+    ''' Makes level pintLevel (0-5) current: sizes the map for its screens, gives the map and the
+    ''' object list fresh images to draw on, clears the selection and draws the level.
+    ''' </summary>
+    Private Sub radLevel_Changed(ByVal pintLevel As Integer)
+        gintLevel = pintLevel
+        picLevel.Height = IIf(gintLevel = 5, 14, 12) * 256
+        picLevel.Image = New Bitmap(picLevel.Width, picLevel.Height)
+        picObject.Image = New Bitmap(picObject.Width, picObject.Height)
+        mgfxLevel = Graphics.FromImage(picLevel.Image)
+        mgfxObject = Graphics.FromImage(picObject.Image)
+
+        picSelected.Image = Nothing
+        picSelected.Tag = ""
+        mrectLastObjectSelected = New Rectangle
+
+        BuildLevelLargeTiles()
+        LoadLevel()
+        LoadObjectsToLevel()
+        UpdatePalette()
+    End Sub
+
     Private Sub picBG_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picBG04.Click, picBG03.Click, picBG09.Click, picBG08.Click, picBG07.Click, picBG06.Click, picBG05.Click, picBG0F.Click, picBG0E.Click, picBG0D.Click, picBG0C.Click, picBG0B.Click, picBG0A.Click, picBG02.Click, picBG01.Click, picBG00.Click
         picPalette(sender, "BG")
     End Sub
@@ -209,6 +231,19 @@ Partial Public Class formMain
         For intIndex As Integer = 0 To 15
             cmbHelipadScreenStart.Items.Add(Hex(intIndex).ToString.PadLeft(4, " "c))
             cmbHelipadScreenEnd.Items.Add(Hex(intIndex).ToString.PadLeft(4, " "c))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Slot i of each level's conversion table stands for object value i, so the object sheets
+    ''' hold one 32-pixel row per value.
+    ''' </summary>
+    Private Sub BuildObjectConversionTables()
+        For intLevelIndex As Integer = 0 To 5
+            For intIndex As Integer = 0 To 255
+                gaObjects(intLevelIndex).ConversionTable(intIndex).ObjectValue = intIndex
+                gaObjects(intLevelIndex).ConversionTable(intIndex).Name = "Object " & Hex(intIndex).PadLeft(2, "0")
+            Next
         Next
     End Sub
 
@@ -508,19 +543,4 @@ Partial Public Class formMain
         mabolF2Tiles(5, &H82) = True
         mabolF2Tiles(5, &H83) = True
     End Sub
-
-    ''' <summary>
-    ''' Grows the array by one slot and returns that slot's index; Nothing becomes a single slot at
-    ''' 0, and a 3-element array becomes 4 with 3 returned. ByRef lets the caller see the new array.
-    ''' </summary>
-    Public Function AutoRedim(ByRef Arr() As ObjectStruct) As Integer
-        Dim length As Integer
-        If Arr Is Nothing Then
-            length = 0
-        Else
-            length = UBound(Arr) + 1
-        End If
-        ReDim Preserve Arr(length)
-        Return length
-    End Function
 End Class

@@ -42,6 +42,21 @@ Public Module modGlobals
     Public gintLevel As Integer
 
     ''' <summary>
+    ''' Grows the array by one slot and returns that slot's index; Nothing becomes a single slot at
+    ''' 0, and a 3-element array becomes 4 with 3 returned. ByRef lets the caller see the new array.
+    ''' </summary>
+    Public Function AutoRedim(Of T)(ByRef Arr() As T) As Integer
+        Dim length As Integer
+        If Arr Is Nothing Then
+            length = 0
+        Else
+            length = UBound(Arr) + 1
+        End If
+        ReDim Preserve Arr(length)
+        Return length
+    End Function
+
+    ''' <summary>
     ''' Expands a stream of control-byte blocks into raw level bytes. A count of 0 adds nothing but
     ''' still uses up the following byte in run mode.
     ''' </summary>
