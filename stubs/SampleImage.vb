@@ -31,7 +31,7 @@ Public Module SampleImage
             abytFile(gacintLevelLargeTileOffsetAddress(intLevel)) = CByte(If(intLevel = 1 Or intLevel = 3 Or intLevel = 4, 17, 0))
             For intTile As Integer = abytFile(gacintLevelLargeTileOffsetAddress(intLevel)) To gacintLevelTileCount(intLevel)
                 For intIndex As Integer = 0 To 15
-                    abytFile(gacintLevelLargeTileDefinitionAddress(intLevel) + (intTile - abytFile(gacintLevelLargeTileOffsetAddress(intLevel))) * 16 + intIndex) = CByte((intTile * 5 + intIndex * 3 + intLevel * 7) And &HFF)
+                    abytFile(gacintLevelLargeTileDefinitionAddress(intLevel) + (intTile - abytFile(gacintLevelLargeTileOffsetAddress(intLevel))) * 16 + intIndex) = CByte((intTile * 3 + intLevel * 7) And &HFF)
                 Next
             Next
             For intTile As Integer = 0 To gacintLevelTileCount(intLevel)
@@ -39,9 +39,10 @@ Public Module SampleImage
             Next
 
             ' Pattern table: one record (bank 0) pointing at 2 skipped bytes and a run-length stream
-            ' of 4096 bytes, 16 for each of 256 patterns.
+            ' of 4096 bytes, 16 for each of 256 patterns: pattern p has its top (p Mod 8) + 1 rows
+            ' set in the low plane and its left columns set in the high plane.
             For intIndex As Integer = 0 To 4095
-                abytPattern(intIndex) = CByte(If(intIndex Mod 16 < 8, (intIndex \ 16) Xor (intLevel * 8), ((intIndex \ 16) * 3 + intIndex Mod 8 + intLevel) * 17) And &HFF)
+                abytPattern(intIndex) = CByte(If(intIndex Mod 16 < 8, If(intIndex Mod 8 <= (intIndex \ 16) Mod 8, &HFF, 0), (&HFF << ((intIndex \ 128) Mod 8)) And &HFF))
             Next
             abytFile(gacintLevelPatternTableAddress(intLevel)) = 0
             abytFile(gacintLevelPatternTableAddress(intLevel) + 1) = CByte((intPointer - &H10) And &HFF)
