@@ -67,6 +67,7 @@ Partial Public Class formMain
             parts = Split(CStr(picSelected.Tag), ",")
             If Not picSelected.Image Is Nothing Then
                 If parts(0) = "OBJECT" Then
+                    mbolNotSaved = True
                     Dim lngTile As Integer
                     ' Object X counts 4-pixel units and Y counts pixels up from the bottom, so X/8
                     ' is the 32-pixel column and Y/32 the row. Example: X=&H25, Y=&H70 gives tile
@@ -237,6 +238,41 @@ Partial Public Class formMain
         End Try
 
 
+    End Sub
+
+    ''' <summary>
+    ''' The list draws the objects 8 to a row, 32 pixels each. A left click selects the object for
+    ''' moving, a right click edits it in formObject; a click past the last object does nothing.
+    ''' </summary>
+    Private Sub picObject_MouseDown(sender As Object, e As MouseEventArgs) Handles picObject.MouseDown
+        Dim intObject As Integer = CInt(Int(e.X / 32) + Int(e.Y / 32) * 8)
+        Dim frm As formObject
+
+        If intObject > UBound(gaObjects(gintLevel).LevelObjects) Then Exit Sub
+
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            mrectLastObjectSelected = New Rectangle((intObject Mod 8) * 32, CInt(Int(intObject / 8)) * 32, 32, 32)
+            picSelected.Image = ImageSubset(CType(picObject.Image, Bitmap), New Rectangle(0, 0, 32, 32), mrectLastObjectSelected)
+            picSelected.Tag = "OBJECT," & intObject
+            LoadObjectsToLevel()
+
+            lblObjectX.Text = Hex(gaObjects(gintLevel).LevelObjects(intObject).X)
+            lblObjectY.Text = Hex(gaObjects(gintLevel).LevelObjects(intObject).Y)
+            lblOddY.Visible = gaObjects(gintLevel).LevelObjects(intObject).Y Mod 2 <> 0
+            lblSpawnsAtBottom.Visible = gaObjects(gintLevel).LevelObjects(intObject).SpawnAtBottom
+        ElseIf e.Button = Windows.Forms.MouseButtons.Right Then
+            frm = New formObject
+            frm.intObjectIndex = intObject
+            frm.FormLeft = Me.Left + (Me.Width / 2)
+            frm.FormTop = Me.Top
+            frm.ShowDialog()
+
+            ' formObject has already written the spawn choice; a picked row also gives a new value.
+            If frm.bmpObject IsNot Nothing Then gaObjects(gintLevel).LevelObjects(intObject).ObjectValue = frm.intObjectValue
+            mbolNotSaved = True
+            LoadLevel()
+            LoadObjectsToLevel()
+        End If
     End Sub
 #End Region
 

@@ -380,6 +380,17 @@ Partial Public Class formMain
                 End If
             Next
 
+            ' The last list ends with &HEF too, and every screen above it gets an empty list.
+            For intScreen As Integer = intScreenValue / 256 + 1 To IIf(intLevelIndex = 5, 13, 11)
+                mabytFileData(intCalcScreen) = &HEF
+                intCalcScreen = intCalcScreen + 1
+                maintScreenHeaderAddressData(intLevelIndex, intScreen) = maintScreenHeaderAddressData(intLevelIndex, intScreen - 1) + intScreenByteCount + 1
+                mabytFileData(gacintLevelScreenHeaderStartAddress(intLevelIndex) + intScreen * 2) = maintScreenHeaderAddressData(intLevelIndex, intScreen) And &HFF
+                mabytFileData(gacintLevelScreenHeaderStartAddress(intLevelIndex) + intScreen * 2 + 1) = (maintScreenHeaderAddressData(intLevelIndex, intScreen) And &HFF00) / 256
+                intScreenByteCount = 0
+            Next
+            mabytFileData(intCalcScreen) = &HEF
+
         Next intLevelIndex
     End Sub
 
