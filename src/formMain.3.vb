@@ -294,17 +294,22 @@ Partial Public Class formMain
 
         strFilename = "Help.htm"
         ' Need to save the resource to a file
-        Dim strPath As String = Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.System)) & "TEMP\Jackal Level Editor\"
+        Dim strPath As String = Path.Combine(Path.GetTempPath(), "Jackal Level Editor")
 
         If Not Directory.Exists(strPath) Then
             Directory.CreateDirectory(strPath)
         End If
         ' The image and the page are written to the same folder before the page is opened.
-        modPicture.SaveImageAs(My.Resources.LE, strPath & "\LE.jpg", 100, Imaging.ImageFormat.Jpeg)
-        File.WriteAllText(strPath & "\" & strFilename, My.Resources.Help)
+        modPicture.SaveImageAs(My.Resources.LE, Path.Combine(strPath, "LE.jpg"), 100, Imaging.ImageFormat.Jpeg)
+        File.WriteAllText(Path.Combine(strPath, strFilename), My.Resources.Help)
 
-        ' Open the Help
-        System.Diagnostics.Process.Start(strPath & "\" & strFilename)
+        ' Open the Help. Mono does not hand a document to the desktop's opener, so there it is
+        ' given to xdg-open directly.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & Path.Combine(strPath, strFilename) & """")
+        Else
+            System.Diagnostics.Process.Start(Path.Combine(strPath, strFilename))
+        End If
     End Sub
 
 
