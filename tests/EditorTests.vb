@@ -18,8 +18,7 @@ Public Class EditorTests
     <Fact>
     Public Sub OpeningShowsLevelOne()
         Dim abytImage() As Byte = SampleImage.Build()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             Assert.True(frm.radLevel1.Checked)
             Assert.Equal(0, gintLevel)
             ' Every pixel of the first rows of the tile sheet (8 large tiles a row) is one of the
@@ -41,18 +40,15 @@ Public Class EditorTests
             Assert.Equal(22, gaObjects(0).LevelObjects.Length)
             Assert.NotEqual(0, Pixel(frm.picObject, 5 * 32 + 16, 2 * 32 + 16))
             Assert.Equal(0, Pixel(frm.picObject, 6 * 32 + 16, 2 * 32 + 16))
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub CancellingTheFirstOpenEndsTheProgram()
         Dim prc As Process = Process.Start("mono", """" & GetType(formMain).Assembly.Location & """")
         Try
-            ' The open dialog has the keyboard: Escape cancels it.
-            Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""^Open$""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).WaitForExit(30000)
-            Process.Start("xdotool", "key Escape").WaitForExit()
+            ' Escape, typed into the program's open dialog, cancels it.
+            Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --pid " & prc.Id & " --name ""^Open$"" windowfocus --sync key Escape") With {.UseShellExecute = False, .RedirectStandardOutput = True}).WaitForExit(30000)
             Assert.True(prc.WaitForExit(20000))
         Finally
             If Not prc.HasExited Then prc.Kill()
@@ -62,24 +58,20 @@ Public Class EditorTests
     <Fact>
     Public Sub LevelSixIsFourteenScreens()
         Dim abytImage() As Byte = SampleImage.Build()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             frm.radLevel6.Checked = True
             Assert.Equal(5, gintLevel)
             Assert.Equal(14 * 256, frm.picLevel.Height)
             For intIndex As Integer = 1776 To 1791
                 AssertCellShows(frm, intIndex, MapTile(abytImage, 5, intIndex))
             Next
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub PaintingATileChangesTheLevelAndRightClickPicksItBack()
         Dim abytImage() As Byte = SampleImage.Build()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             ' Tile 13 is row 1, column 5 of the sheet; map index 52 is row 3, column 4.
             Click(frm.picTile, 5 * 32 + 4, 32 + 4)
             Assert.Equal("TILE,13", frm.picSelected.Tag)
@@ -89,16 +81,13 @@ Public Class EditorTests
 
             Click(frm.picLevel, 7 * 32 + 10, frm.picLevel.Height - 2 * 32 - 10, MouseButtons.Right)
             Assert.Equal("TILE," & MapTile(abytImage, 0, 39), frm.picSelected.Tag)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub SaveWritesTheTileAndSaveAsLeavesTheOldFile()
         Dim strPath As String = NewImage(), strNewPath As String = Path.ChangeExtension(strPath, ".copy.nes")
-        Dim frm As formMain = Open(strPath)
-        Try
+        WithEditor(strPath, Sub(frm)
             Click(frm.picTile, 5 * 32 + 4, 32 + 4)
             Click(frm.picLevel, 4 * 32 + 10, frm.picLevel.Height - 3 * 32 - 10)
             frm.tsmFileSave.PerformClick()
@@ -111,16 +100,11 @@ Public Class EditorTests
             Assert.Equal(6, MapTile(File.ReadAllBytes(strNewPath), 0, 52))
             Assert.Equal(13, MapTile(File.ReadAllBytes(strPath), 0, 52))
             Assert.EndsWith(strNewPath, frm.Text)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
 
-        frm = Open(strPath)
-        Try
+        WithEditor(strPath, Sub(frm)
             Assert.Equal(13, GetField(Of LevelStruct())(frm, "maLevelData")(0).LevelData(52))
             AssertCellShows(frm, 52, 13)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 End Class

@@ -54,6 +54,16 @@ Friend Module Harness
         Return frm
     End Function
 
+    ''' <summary>Opens pstrPath in a new editor, runs pTest on it, then disposes the editor.</summary>
+    Sub WithEditor(ByVal pstrPath As String, ByVal pTest As Action(Of formMain))
+        Dim frm As formMain = Open(pstrPath)
+        Try
+            pTest(frm)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
     Function GetField(Of T)(ByVal pobj As Object, ByVal pstrName As String) As T
         Return CType(pobj.GetType().GetField(pstrName, Flags).GetValue(pobj), T)
     End Function

@@ -11,8 +11,7 @@ Public Class HelpTests
 
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), "Jackal Level Editor")
         If Directory.Exists(strFolder) Then Directory.Delete(strFolder, True)
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             frm.tsmHelp.PerformClick()
             Assert.Contains("src=""LE.jpg""", File.ReadAllText(Path.Combine(strFolder, "Help.htm")))
             Using bmp As New Bitmap(Path.Combine(strFolder, "LE.jpg"))
@@ -23,8 +22,6 @@ Public Class HelpTests
                 Threading.Thread.Sleep(100)
             Next
             Assert.Equal(Path.Combine(strFolder, "Help.htm"), File.ReadAllText(strOpened).Trim())
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 End Class

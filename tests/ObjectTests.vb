@@ -10,6 +10,14 @@ Public Class ObjectTests
         Click(frm.picLevel, pintX * 4, frm.picLevel.Height - pintY)
     End Sub
 
+    ''' <summary>Answers formObject: spawn at the bottom, and the sheet's row pintRow.</summary>
+    Private Function EditObject(ByVal pintRow As Integer) As Action(Of Form)
+        Return Sub(dlg)
+                   CType(dlg, formObject).radSpawnBottom.Checked = True
+                   Click(CType(dlg, formObject).picObject, 5, pintRow * 32 + 5)
+               End Sub
+    End Function
+
     Private Function Described(ByVal paObjects() As ObjectStruct) As List(Of String)
         Dim lst As New List(Of String)
         For Each obj As ObjectStruct In paObjects
@@ -21,8 +29,7 @@ Public Class ObjectTests
 
     <Fact>
     Public Sub SelectingAnObjectFillsTheLabelsAndTag()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             ' Object 1 of level 1: screen 1, Y byte 151, X byte 95.
             Click(frm.picObject, 32 + 5, 5)
             Assert.Equal("OBJECT,1", frm.picSelected.Tag)
@@ -36,15 +43,12 @@ Public Class ObjectTests
             ' Level 1 has 22 objects: a click on cell 22 selects nothing.
             Click(frm.picObject, 6 * 32 + 5, 2 * 32 + 5)
             Assert.Equal("OBJECT,1", frm.picSelected.Tag)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ClicksAndArrowKeysMoveTheObjectWhereItMayStand()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             MoveObject(frm, 0, 50, 900)
             Assert.Equal(50, gaObjects(0).LevelObjects(0).X)
             Assert.Equal(900, gaObjects(0).LevelObjects(0).Y)
@@ -60,55 +64,36 @@ Public Class ObjectTests
             Assert.Equal(51, gaObjects(0).LevelObjects(0).X)
             Assert.Equal(908, gaObjects(0).LevelObjects(0).Y)
             Assert.Equal("38C", frm.lblObjectY.Text)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub EditingAnObjectChangesItsValueAndSpawn()
-        Dim frm As formMain = Open(NewImage())
-        Try
-            WhenDialog(Sub(dlg)
-                           Dim frmObject As formObject = CType(dlg, formObject)
-                           frmObject.radSpawnBottom.Checked = True
-                           Click(frmObject.picObject, 5, 5 * 32 + 5)
-                       End Sub)
+        WithEditor(NewImage(), Sub(frm)
+            WhenDialog(EditObject(5))
             Click(frm.picObject, 2 * 32 + 5, 5, MouseButtons.Right)
             Assert.Equal(5, gaObjects(0).LevelObjects(2).ObjectValue)
             Assert.True(gaObjects(0).LevelObjects(2).SpawnAtBottom)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub MovedAndEditedObjectsAreReadBackAfterSaving()
         Dim strPath As String = NewImage()
-        Dim frm As formMain = Open(strPath)
         Dim lstExpected As List(Of String)
-        Try
+        WithEditor(strPath, Sub(frm)
             ' Objects 20 and 21 are the top screen's: it is left empty.
             MoveObject(frm, 20, 40, 5 * 256 + 100)
             MoveObject(frm, 21, 60, 5 * 256 + 120)
-            WhenDialog(Sub(dlg)
-                           Dim frmObject As formObject = CType(dlg, formObject)
-                           frmObject.radSpawnBottom.Checked = True
-                           Click(frmObject.picObject, 5, 9 * 32 + 5)
-                       End Sub)
+            WhenDialog(EditObject(9))
             Click(frm.picObject, 4 * 32 + 5, 2 * 32 + 5, MouseButtons.Right)
             lstExpected = Described(gaObjects(0).LevelObjects)
             frm.tsmFileSave.PerformClick()
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
 
-        frm = Open(strPath)
-        Try
+        WithEditor(strPath, Sub(frm)
             Assert.Equal(lstExpected, Described(gaObjects(0).LevelObjects))
             Assert.Contains("1380,40,9,True", lstExpected)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 End Class

@@ -24,8 +24,7 @@ Public Class PaletteTests
 
     <Fact>
     Public Sub PickingAColourSetsTheBoxTheEntryAndTheMap()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             Dim intOld As Integer = frm.picBG03.BackColor.ToArgb()
             WhenDialog(PickColor(&H21))
             Raise(frm.picBG03, "OnClick", EventArgs.Empty)
@@ -40,30 +39,24 @@ Public Class PaletteTests
             Raise(frm.picSprite05, "OnClick", EventArgs.Empty)
             Assert.Equal(intSprite, frm.picSprite05.BackColor.ToArgb())
             Assert.Equal(intSprite, NEStoRGB(GetField(Of PaletteStruct())(frm, "maPaletteData")(0).PaletteData(21)).ToArgb())
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub F2BoxesShowOnlyOnLevelsWithF2Palettes()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             Assert.False(frm.picF2BG00.Visible)
             Assert.True(frm.picF2Sprite00.Visible)
             frm.radLevel3.Checked = True
             Assert.True(frm.picF2BG00.Visible)
             Assert.False(frm.picF2Sprite00.Visible)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub EditedColoursAndHelipadScreensAreReadBackAfterSaving()
         Dim strPath As String = NewImage()
-        Dim frm As formMain = Open(strPath)
-        Try
+        WithEditor(strPath, Sub(frm)
             frm.radLevel3.Checked = True
             WhenDialog(PickColor(&H30))
             Raise(frm.picF2BG02, "OnClick", EventArgs.Empty)
@@ -74,27 +67,21 @@ Public Class PaletteTests
             Assert.Equal(4, GetField(Of HelipadStruct())(frm, "maHelipadPaletteData")(2).StartScreen)
             Assert.Equal(10, GetField(Of HelipadStruct())(frm, "maHelipadPaletteData")(2).EndScreen)
             frm.tsmFileSave.PerformClick()
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
 
-        frm = Open(strPath)
-        Try
+        WithEditor(strPath, Sub(frm)
             frm.radLevel3.Checked = True
             Assert.Equal(NEStoRGB(&H30).ToArgb(), frm.picF2BG02.BackColor.ToArgb())
             Assert.Equal(&H16, GetField(Of HelipadStruct())(frm, "maHelipadPaletteData")(2).PaletteData(&H21))
             Assert.Equal("   4", frm.cmbHelipadScreenStart.Text)
             Assert.Equal("   A", frm.cmbHelipadScreenEnd.Text)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub GridAndGrayLinesRedrawTheMap()
-        Dim frm As formMain = Open(NewImage())
         Dim intGreen As Integer = Color.FromArgb(255, 0, 255, 0).ToArgb(), intGray As Integer = Color.FromArgb(255, 100, 100, 100).ToArgb()
-        Try
+        WithEditor(NewImage(), Sub(frm)
             frm.chkGridLines.Checked = True
             Assert.Equal(intGreen, Pixel(frm.picLevel, 32, frm.picLevel.Height - 100))
             frm.chkGridLines.Checked = False
@@ -104,28 +91,22 @@ Public Class PaletteTests
             Assert.Equal(intGray, Pixel(frm.picLevel, 100, frm.picLevel.Height - 256 - 5))
             frm.chkGrayLines.Checked = False
             Assert.NotEqual(intGray, Pixel(frm.picLevel, 100, frm.picLevel.Height - 256 - 5))
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub MouseWheelScrollsTheMapByOneScreen()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             Raise(frm, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 10, 10, -120))
             Assert.Equal(-256, frm.pnlLevel.AutoScrollPosition.Y)
             Raise(frm, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 10, 10, 120))
             Assert.Equal(0, frm.pnlLevel.AutoScrollPosition.Y)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ClosingWithUnsavedChangesAsksFirst()
-        Dim frm As formMain = Open(NewImage())
-        Try
+        WithEditor(NewImage(), Sub(frm)
             Click(frm.picTile, 4, 4)
             Click(frm.picLevel, 40, 40)
             WhenDialog(Sub(dlg) ClickButton(dlg, "No"))
@@ -135,8 +116,6 @@ Public Class PaletteTests
             WhenDialog(Sub(dlg) ClickButton(dlg, "Yes"))
             frm.Close()
             Assert.False(frm.Visible)
-        Finally
-            frm.Dispose()
-        End Try
+        End Sub)
     End Sub
 End Class
