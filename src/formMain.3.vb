@@ -209,9 +209,6 @@ Partial Public Class formMain
         mintMouseY = CInt(Int(e.Y / 32))
     End Sub
 
-#End Region
-
-
     ''' <summary>
     ''' The tile sheet is 8 tiles of 32 pixels across, so the click (96, 64) picks tile 19.
     ''' </summary>
@@ -221,6 +218,9 @@ Partial Public Class formMain
         picSelected.Image = ImageSubset(CType(picTile.Image, Bitmap), New Rectangle(0, 0, 32, 32), New Rectangle((intTile Mod 8) * 32, CInt(Int(intTile / 8)) * 32, 32, 32))
         picSelected.Tag = "TILE," & intTile
     End Sub
+
+#End Region
+
 
 #Region "Object"
 
