@@ -300,7 +300,8 @@ Public Module modFileDIR
                     End If
                 Next lngSectionLoop
 
-                Return New ClsError(False, Nothing, lstINISections)
+                ' A bad line or header found above is reported instead of the sections read.
+                Return If(ReadINI, New ClsError(False, Nothing, lstINISections))
             Else
                 Return New ClsError(True, Nothing, "INI File corrupt.  No sections found.")
             End If

@@ -126,7 +126,7 @@ Public Module modGlobals
 
                     ' Caps the run at 127 because the count must fit in 7 bits. For example, five
                     ' 07 bytes become 05 07.
-                    Do While plbytUnCompressed(llngPointer) = lbytByteToRepeat And llngIngoreSeriesCount < 127
+                    Do While llngPointer < plbytUnCompressed.Count() AndAlso plbytUnCompressed(llngPointer) = lbytByteToRepeat And llngIngoreSeriesCount < 127
 
                         llngPointer += 1
                         llngIngoreSeriesCount += 1
@@ -141,11 +141,13 @@ Public Module modGlobals
                     llngIngoreSeriesCount = 0
                     llngSeriesStartPointer = llngPointer
 
-                    ' The literal block ends where four equal bytes begin, or after 127 bytes.
-                    Do While (plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 1) Or _
+                    ' The literal block ends where four equal bytes begin, at the end of the data, or
+                    ' after 126 bytes (127 would give control byte &HFF, which ends the stream).
+                    Do While llngSeriesStartPointer < plbytUnCompressed.Count() AndAlso (llngSeriesStartPointer + 3 >= plbytUnCompressed.Count() OrElse _
+                                (plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 1) Or _
                                 plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 2) Or _
-                                plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 3)) And _
-                                llngIngoreSeriesCount < 127
+                                plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 3))) And _
+                                llngIngoreSeriesCount < 126
 
                         llngSeriesStartPointer += 1
                         llngIngoreSeriesCount += 1
@@ -168,11 +170,16 @@ Public Module modGlobals
 
             Else
 
-                'We are only 1 byte away from the end of the data
+                'Fewer than three bytes are left: they go out as one last literal block
+                If llngPointer < plbytUnCompressed.Count() Then CompressKonamiRLE.Add(CByte(&H80 Or (plbytUnCompressed.Count() - llngPointer)))
+                For lintIndex = llngPointer To plbytUnCompressed.Count() - 1
+                    CompressKonamiRLE.Add(plbytUnCompressed(lintIndex))
+                Next
+                llngPointer = plbytUnCompressed.Count()
 
             End If
 
-        Loop While llngPointer <= plbytUnCompressed.Count()
+        Loop While llngPointer < plbytUnCompressed.Count()
 
         CompressKonamiRLE.Add(&HFF)
 
