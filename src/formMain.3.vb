@@ -121,13 +121,12 @@ Partial Public Class formMain
 
 #Region "Level"
     Private Sub picLevel_MouseDown(sender As Object, e As MouseEventArgs) Handles picLevel.MouseDown
-        mbolNotSaved = True
-
         Dim parts() As String, lngButtonX, lngButtonY As Integer, intTile As Byte
 
         lngButtonX = CInt(Int(e.X / 32))
         lngButtonY = CInt(Int(e.Y / 32))
         If e.Button = Windows.Forms.MouseButtons.Left Then
+            mbolNotSaved = True
 
             parts = Split(CStr(picSelected.Tag), ",")
             If Not picSelected.Image Is Nothing Then
@@ -144,7 +143,7 @@ Partial Public Class formMain
                             ' The object is moved only where placement is allowed. The old tile is
                             ' redrawn before the coordinates change and the new tile after, so no
                             ' stale image is left behind.
-                            If isPlacementOK(CInt(e.X / 4), picLevel.Height - e.Y) Then
+                            If isPlacementOK(CInt(Int(e.X / 4)), picLevel.Height - e.Y) Then
                                 Dim lngTile As Integer
                                 lngTile = CInt(Int(.LevelObjects(CInt(parts(1))).X / 8))
                                 lngTile = CInt(lngTile + Int(.LevelObjects(CInt(parts(1))).Y / 32) * 16)
@@ -269,6 +268,7 @@ Partial Public Class formMain
 
             ' formObject has already written the spawn choice; a picked row also gives a new value.
             If frm.bmpObject IsNot Nothing Then gaObjects(gintLevel).LevelObjects(intObject).ObjectValue = frm.intObjectValue
+            frm.Dispose()
             mbolNotSaved = True
             LoadLevel()
             LoadObjectsToLevel()
@@ -444,7 +444,7 @@ Partial Public Class formMain
                 ReDim abytCompressedData(CInt(UBound(mabytFileData) - llngOffset))
                 ' The two bytes at the offset are skipped. Everything to the end of the file is
                 ' handed to the decompressor, and each record's output is appended in order.
-                System.Array.Copy(mabytFileData, llngOffset + 2, abytCompressedData, 0, UBound(mabytFileData) - (llngOffset + 2))
+                System.Array.Copy(mabytFileData, llngOffset + 2, abytCompressedData, 0, UBound(mabytFileData) + 1 - (llngOffset + 2))
                 datacollection.AddRange(DecompressKonamiRLE(abytCompressedData))
 
             End While

@@ -81,6 +81,7 @@ Partial Public Class formMain
         frm = New formNESColor
         frm.FormLeft = Me.Left + (Me.Width / 2)
         frm.ShowDialog()
+        frm.Dispose()
 
         mbolNotSaved = True
 
@@ -118,10 +119,10 @@ Partial Public Class formMain
 
     Private Sub Initialize()
         Me.Text = "Jackal Level Editor   v:" & Application.ProductVersion
-        Me.Top = ((Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2)
-        Me.Left = ((Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2)
         Me.Width = 1440 - 5
         Me.Height = 900
+        Me.Top = ((Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2)
+        Me.Left = ((Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2)
 
         tlpMain.ColumnStyles(0).Width = 540
         tlpMain.ColumnStyles(2).Width = 710
@@ -265,6 +266,7 @@ Partial Public Class formMain
             bmp = ImageSubset(CType(picTile.Image, Bitmap), New Rectangle(New Point(0, 0), New Size(32, 32)), New Rectangle(intColumnNumber * 32, intRowNumber * 32, 32, 32))
             ' Entry 0 is drawn at the bottom-left; rows go upward, 16 cells per row.
             mgfxLevel.DrawImage(bmp, New Point(intX * 32, picLevel.Height - (intY * 32) - 32))
+            bmp.Dispose()
             intX += 1
 
             If intX = 16 Then
@@ -311,6 +313,7 @@ Partial Public Class formMain
 
                 bmp = ImageSubset(CType(picTile.Image, Bitmap), New Rectangle(New Point(0, 0), New Size(32, 32)), New Rectangle(intColumnNumber * 32, intRowNumber * 32, 32, 32))
                 mgfxLevel.DrawImage(bmp, New Point(intX * 32, picLevel.Height - (intY * 32) - 32))
+                bmp.Dispose()
             End If
         Next
         DrawScreenLines()
@@ -347,7 +350,7 @@ Partial Public Class formMain
                 ' The object's row in the stage sheet comes from its conversion-table slot;
                 ' unmatched values fall back to slot 0.
                 bmpObjectTiles = ImageSubset(bmpObject, New Rectangle(0, 0, 32, 32), New Rectangle(0, (intIndex2) * 32, 32, 32))
-                mgfxObject.DrawImage(New Bitmap(bmpObjectTiles), New Point(intObjectX * 32, intObjectY * 32))
+                mgfxObject.DrawImage(bmpObjectTiles, New Point(intObjectX * 32, intObjectY * 32))
 
 
                 ' Transparency is applied only after the list copy is drawn, so the list keeps the
@@ -356,7 +359,8 @@ Partial Public Class formMain
                 ' X is stored in 4-pixel units and Y in pixels up from the bottom; e.g. X 40, Y
                 ' 100 with zero offset draws at (144, Height - 132), the -16 centring the 32-pixel
                 ' image on X.
-                mgfxLevel.DrawImage(New Bitmap(bmpObjectTiles), New Point((.LevelObjects(intIndex).X + .Offset(intIndex2).X) * 4 - 16, picLevel.Height - .LevelObjects(intIndex).Y - 32 + .Offset(intIndex2).Y))
+                mgfxLevel.DrawImage(bmpObjectTiles, New Point((.LevelObjects(intIndex).X + .Offset(intIndex2).X) * 4 - 16, picLevel.Height - .LevelObjects(intIndex).Y - 32 + .Offset(intIndex2).Y))
+                bmpObjectTiles.Dispose()
                 intObjectX += 1
 
                 If intObjectX = 8 Then
@@ -365,6 +369,7 @@ Partial Public Class formMain
                 End If
             Next intIndex
         End With
+        bmpObject.Dispose()
         picObject.Refresh()
         picLevel.Refresh()
 

@@ -16,17 +16,17 @@ Public Class formObject
         ' Values 0 to 4 load levels 1 to 5, and any other value loads the level 6 sheet.
         Select Case gintLevel
             Case 0
-                picObject.Image = New Bitmap(My.Resources.Objects_Level1)
+                picObject.Image = My.Resources.Objects_Level1
             Case 1
-                picObject.Image = New Bitmap(My.Resources.Objects_Level2)
+                picObject.Image = My.Resources.Objects_Level2
             Case 2
-                picObject.Image = New Bitmap(My.Resources.Objects_Level3)
+                picObject.Image = My.Resources.Objects_Level3
             Case 3
-                picObject.Image = New Bitmap(My.Resources.Objects_Level4)
+                picObject.Image = My.Resources.Objects_Level4
             Case 4
-                picObject.Image = New Bitmap(My.Resources.Objects_Level5)
+                picObject.Image = My.Resources.Objects_Level5
             Case Else
-                picObject.Image = New Bitmap(My.Resources.Objects_Level6)
+                picObject.Image = My.Resources.Objects_Level6
         End Select
 
         ' Sizing the picture to the sheet lets the panel scroll over every row.
@@ -38,6 +38,10 @@ Public Class formObject
         Else
             radSpawnTop.Checked = True
         End If
+    End Sub
+
+    Private Sub formObject_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        picObject.Image.Dispose()
     End Sub
 
     Private Sub picObject_MouseDown(sender As Object, e As MouseEventArgs) Handles picObject.MouseDown

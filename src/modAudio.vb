@@ -10,11 +10,11 @@ Module modAudio
     Public Const Pi As Double = 3.14159265358979
     Public Structure WAVEHDR
         Public lpData As Int64               ' pointer to locked data buffer
-        Public dwBufferLength As Int64       ' length of data buffer
-        Public dwBytesRecorded As Int64      ' used for input only
+        Public dwBufferLength As Int32       ' length of data buffer
+        Public dwBytesRecorded As Int32      ' used for input only
         Public dwUser As Int64               ' for client's use
-        Public dwFlags As Int64              ' assorted flags (see defines)
-        Public dwLoops As Int64              ' loop control counter
+        Public dwFlags As Int32              ' assorted flags (see defines)
+        Public dwLoops As Int32              ' loop control counter
         Public lpNext As Int64               ' reserved for driver
         Public Reserved As Int64             ' reserved for driver
     End Structure
@@ -29,28 +29,29 @@ Module modAudio
     End Structure
 
     Public Structure WAVEFORMAT
-        Public wFormatTag As Integer
-        Public nChannels As Integer
-        Public nSamplesPerSec As Int64
-        Public nAvgBytesPerSec As Int64
-        Public nBlockAlign As Integer
-        Public wBitsPerSample As Integer
-        Public cbSize As Integer
+        Public wFormatTag As Int16
+        Public nChannels As Int16
+        Public nSamplesPerSec As Int32
+        Public nAvgBytesPerSec As Int32
+        Public nBlockAlign As Int16
+        Public wBitsPerSample As Int16
+        Public cbSize As Int16
     End Structure
 #Region "Waveform Player"
 
     ' Functions used by waveform player
-    Public Declare Function waveInOpen Lib "winmm.dll" (ByVal lphWaveIn As Int64, ByVal uDeviceID As Int64, ByVal lpFormat As WAVEFORMAT, ByVal dwCallback As Int64, ByVal dwInstance As Int64, ByVal dwFlags As Int64) As Int64
-    Public Declare Function waveInPrepareHeader Lib "winmm.dll" (ByVal hWaveIn As Int64, ByVal lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
+    Public Delegate Sub WaveInProcCallback(ByVal hwi As Int64, ByVal uMsg As Int64, ByVal dwInstance As Int64, ByRef hdr As WAVEHDR, ByVal dwParam2 As Int64)
+    Public Declare Function waveInOpen Lib "winmm.dll" (ByRef lphWaveIn As Int64, ByVal uDeviceID As Int64, ByRef lpFormat As WAVEFORMAT, ByVal dwCallback As WaveInProcCallback, ByVal dwInstance As Int64, ByVal dwFlags As Int64) As Int64
+    Public Declare Function waveInPrepareHeader Lib "winmm.dll" (ByVal hWaveIn As Int64, ByRef lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
     Public Declare Function waveInReset Lib "winmm.dll" (ByVal hWaveIn As Int64) As Int64
     Public Declare Function waveInStart Lib "winmm.dll" (ByVal hWaveIn As Int64) As Int64
     Public Declare Function waveInStop Lib "winmm.dll" (ByVal hWaveIn As Int64) As Int64
-    Public Declare Function waveInUnprepareHeader Lib "winmm.dll" (ByVal hWaveIn As Int64, ByVal lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
+    Public Declare Function waveInUnprepareHeader Lib "winmm.dll" (ByVal hWaveIn As Int64, ByRef lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
     Public Declare Function waveInClose Lib "winmm.dll" (ByVal hWaveIn As Int64) As Int64
     Public Declare Function waveInGetDevCaps Lib "winmm.dll" Alias "waveInGetDevCapsA" (ByVal uDeviceID As Int64, ByVal lpCaps As WAVEINCAPS, ByVal uSize As Int64) As Int64
     Public Declare Function waveInGetNumDevs Lib "winmm.dll" () As Int64
     Public Declare Function waveInGetErrorText Lib "winmm.dll" Alias "waveInGetErrorTextA" (ByVal err As Int64, ByVal lpText As String, ByVal uSize As Int64) As Int64
-    Public Declare Function waveInAddBuffer Lib "winmm.dll" (ByVal hWaveIn As Int64, ByVal lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
+    Public Declare Function waveInAddBuffer Lib "winmm.dll" (ByVal hWaveIn As Int64, ByRef lpWaveInHdr As WAVEHDR, ByVal uSize As Int64) As Int64
 
     Public Declare Function CopyMemory Lib "kernel32.dll" Alias "RtlMoveMemory" (ByVal dest As Object, ByVal src As Object, ByVal length As Int64) As Int64
 
@@ -64,6 +65,10 @@ Module modAudio
     ''' </summary>
     Public hmem(2) As Int64
     Public inhdr(2) As WAVEHDR
+    ' The driver keeps pointers to the queued headers, so they stay pinned while recording, and
+    ' the callback delegate is kept here so it lives as long as the device calls it.
+    Private hdrPin As Runtime.InteropServices.GCHandle
+    Private waveInCallback As WaveInProcCallback = AddressOf waveInProc
 
     ' buffers for recording waveform data
     Public Const NUM_BUFFERS As Integer = 2
@@ -78,7 +83,7 @@ Module modAudio
     Public Declare Function mixerGetControlDetails Lib "winmm.dll" Alias "mixerGetControlDetailsA" (ByVal hmxobj As Int64, ByVal pmxcd As MIXERCONTROLDETAILS, ByVal fdwDetails As Int64) As Int64
     Public Declare Function mixerGetDevCaps Lib "winmm.dll" Alias "mixerGetDevCapsA" (ByVal uMxId As Int64, ByVal pmxcaps As MIXERCAPS, ByVal cbmxcaps As Int64) As Int64
     Public Declare Function mixerGetID Lib "winmm.dll" (ByVal hmxobj As Int64, ByVal pumxID As Int64, ByVal fdwId As Int64) As Int64
-    Public Declare Function mixerGetLineInfo Lib "winmm.dll" Alias "mixerGetLineInfoA" (ByVal hmxobj As Int64, ByVal pmxl As MIXERLINE, ByVal fdwInfo As Int64) As Int64
+    Public Declare Function mixerGetLineInfo Lib "winmm.dll" Alias "mixerGetLineInfoA" (ByVal hmxobj As Int64, ByRef pmxl As MIXERLINE, ByVal fdwInfo As Int64) As Int64
     Public Declare Function mixerGetLineControls Lib "winmm.dll" Alias "mixerGetLineControlsA" (ByVal hmxobj As Int64, ByVal pmxlc As MIXERLINECONTROLS, ByVal fdwControls As Int64) As Int64
     Public Declare Function mixerGetNumDevs Lib "winmm.dll" () As Int64
     Public Declare Function mixerMessage Lib "winmm.dll" (ByVal hmx As Int64, ByVal uMsg As Int64, ByVal dwParam1 As Int64, ByVal dwParam2 As Int64) As Int64
@@ -187,7 +192,7 @@ Module modAudio
         Public Shared szPname As String = New String(Chr(0), MAXPNAMELEN)
     End Structure
 
-    Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByVal [struct] As Object, ByVal ptr As Int64, ByVal cb As Int64)
+    Declare Sub CopyStructFromPtr Lib "kernel32" Alias "RtlMoveMemory" (ByRef [struct] As MIXERCONTROL, ByVal ptr As Int64, ByVal cb As Int64)
     Declare Sub CopyPtrFromStruct Lib "kernel32" Alias "RtlMoveMemory" (ByVal ptr As Int64, ByVal [struct] As Object, ByVal cb As Int64)
     Declare Function GlobalAlloc Lib "kernel32" (ByVal wFlags As Int64, ByVal dwBytes As Int64) As Int64
     Declare Function GlobalLock Lib "kernel32" (ByVal hmem As Int64) As Int64
@@ -298,23 +303,30 @@ Module modAudio
 
 
         ' open waveform audio for input
-        rc = waveInOpen(hWaveIn, DEVICEID, format, 0, 0, 0)
-        ' On failure this returns before any buffer is prepared or queued. fRecording stays False,
-        ' so a later call repeats the whole setup.
+        rc = waveInOpen(hWaveIn, DEVICEID, format, waveInCallback, 0, CALLBACK_FUNCTION)
+        ' On failure the buffers are freed and this returns before any buffer is prepared or
+        ' queued. fRecording stays False, so a later call repeats the whole setup.
         If rc <> 0 Then
             Call waveInGetErrorText(rc, msg, Len(msg))
             MsgBox(msg)
+            For i As Integer = 0 To NUM_BUFFERS - 1
+                GlobalFree(hmem(i))
+            Next i
             Return False
         End If
+
+        hdrPin = Runtime.InteropServices.GCHandle.Alloc(inhdr, Runtime.InteropServices.GCHandleType.Pinned)
 
         ' prepare, and enqueue input buffers
         For i As Integer = 0 To NUM_BUFFERS - 1
 
             rc = waveInPrepareHeader(hWaveIn, inhdr(i), Len(inhdr(i)))
-            ' A failed prepare is only reported; the loop goes on and recording still starts.
+            ' A failed prepare is reported, and everything set up so far is released.
             If rc <> 0 Then
                 Call waveInGetErrorText(rc, msg, Len(msg))
                 MsgBox(msg)
+                StopInput()
+                Return False
             End If
 
         Next i
@@ -337,7 +349,8 @@ Module modAudio
 
         ' start recording
         rc = waveInStart(hWaveIn)
-        Return True
+        If rc <> 0 Then StopInput()
+        Return rc = 0
     End Function
 
     Public Sub StopInput()
@@ -358,6 +371,7 @@ Module modAudio
             waveInUnprepareHeader(hWaveIn, inhdr(i), Len(inhdr(i)))
             GlobalFree(hmem(i))
         Next i
+        If hdrPin.IsAllocated Then hdrPin.Free()
 
         waveInClose(hWaveIn)
     End Sub

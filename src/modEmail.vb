@@ -13,7 +13,7 @@ Module modEmail
             smtp.Credentials = New System.Net.NetworkCredential("support@vendor.example", "SMTP_PASSWORD_PLACEHOLDER")
             smtp.Port = 25
             smtp.EnableSsl = True
-            smtp.Timeout = 5
+            smtp.Timeout = 5000
 
             smtp.Host = "mail.vendor.example"
 
@@ -30,6 +30,7 @@ Module modEmail
             'Add the subject
             mes.Subject = "TEST RECIPE EMAIL"
 
+            mes.Body = txtMessage
             mes.IsBodyHtml = False
 
             ' Send the email
@@ -38,6 +39,9 @@ Module modEmail
         Catch ex As Exception
 
             Return True
+        Finally
+            mes.Dispose()
+            smtp.Dispose()
         End Try
 
         Return False

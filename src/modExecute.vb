@@ -2,20 +2,20 @@ Option Explicit On
 
 Module modExecute
     Public Structure STARTUPINFO
-        Dim cb As Int64
+        Dim cb As Int32
         Dim lpReserved As String
         Dim lpDesktop As String
         Dim lpTitle As String
-        Dim dwX As Int64
-        Dim dwY As Int64
-        Dim dwXSize As Int64
-        Dim dwYSize As Int64
-        Dim dwXCountChars As Int64
-        Dim dwYCountChars As Int64
-        Dim dwFillAttribute As Int64
-        Dim dwFlags As Int64
-        Dim wShowWindow As Int32
-        Dim cbReserved2 As Int32
+        Dim dwX As Int32
+        Dim dwY As Int32
+        Dim dwXSize As Int32
+        Dim dwYSize As Int32
+        Dim dwXCountChars As Int32
+        Dim dwYCountChars As Int32
+        Dim dwFillAttribute As Int32
+        Dim dwFlags As Int32
+        Dim wShowWindow As Int16
+        Dim cbReserved2 As Int16
         Dim lpReserved2 As Int64
         Dim hStdInput As Int64
         Dim hStdOutput As Int64
@@ -25,8 +25,8 @@ Module modExecute
     Public Structure PROCESS_INFORMATION
         Dim hProcess As Int64
         Dim hThread As Int64
-        Dim dwProcessID As Int64
-        Dim dwThreadID As Int64
+        Dim dwProcessID As Int32
+        Dim dwThreadID As Int32
     End Structure
 
     Private Declare Function CreateProcessA Lib "kernel32" _
@@ -38,8 +38,8 @@ Module modExecute
         ByVal dwCreationFlags As Int64, _
         ByVal lpEnvironment As Int64, _
         ByVal lpCurrentDirectory As Int64, _
-        ByVal lpStartupInfo As STARTUPINFO, _
-        ByVal lpProcessInformation As PROCESS_INFORMATION) As Int64
+        ByRef lpStartupInfo As STARTUPINFO, _
+        ByRef lpProcessInformation As PROCESS_INFORMATION) As Int64
 
     Private Declare Function CloseHandle Lib "kernel32" _
         (ByVal hObject As Int64) As Int64
@@ -98,7 +98,7 @@ Module modExecute
     ''' Runs sCommand and polls until the process ends. The result is True when CloseHandle on the
     ''' process handle succeeds.
     ''' </summary>
-    Function ShellAndWait(ByVal tShellAndWait As udtShellAndWait) As Boolean 'raises trappable errors
+    Function ShellAndWait(ByRef tShellAndWait As udtShellAndWait) As Boolean 'raises trappable errors
 
         tShellAndWait.dStart = Now
         tShellAndWait.bTerminated = False
@@ -117,13 +117,14 @@ Module modExecute
         tShellAndWait.bShellAndWaitRunning = True
 
         'initialize start up info
-        tShellAndWait.tStart.cb = Len(tShellAndWait.tStart)
+        tShellAndWait.tStart.cb = Runtime.InteropServices.Marshal.SizeOf(tShellAndWait.tStart)
 
         Dim lRet As Int64
 
         'launch the process test loop while waiting
         lRet = CreateProcessA(0&, tShellAndWait.sCommand, 0&, 0&, 1&, _
                                                     NORMAL_PRIORITY_CLASS, 0&, 0&, tShellAndWait.tStart, tShellAndWait.tProcess)
+        CloseHandle(tShellAndWait.tProcess.hThread)
 
         'will timeout at _shellandwait tShellAndWait.lMilliseconds
         Do
@@ -152,7 +153,7 @@ Module modExecute
             KillLogFileIfTooBig(tShellAndWait)
             Dim txtstr As System.IO.StreamWriter
             txtstr = My.Computer.FileSystem.OpenTextFileWriter(tShellAndWait.sLogFile, True)
-            txtstr.Write(String.Format(tShellAndWait.dStart.ToString, "general date") & _
+            txtstr.WriteLine(String.Format(tShellAndWait.dStart.ToString, "general date") & _
                 ", " & _
                 String.Format(tShellAndWait.dFinish.ToString, "general date") & _
                 ", " & _
@@ -167,7 +168,7 @@ PROC_EXIT:
 
     End Function
 
-    Public Function ShellAndWaitTerminate(ByVal tShellAndWait As udtShellAndWait) As Boolean 'raises trappable errors
+    Public Function ShellAndWaitTerminate(ByRef tShellAndWait As udtShellAndWait) As Boolean 'raises trappable errors
         'call from the main thread to terminate the started tShellAndWait.sCommand
         Dim lRet As Int64
         ' The handle is closed only when TerminateProcess succeeds.
@@ -187,7 +188,7 @@ PROC_EXIT:
             Dim txtstr As System.IO.StreamWriter
 
             txtstr = My.Computer.FileSystem.OpenTextFileWriter(tShellAndWait.sLogFile, True)
-            txtstr.Write( _
+            txtstr.WriteLine( _
                 String.Format(Now, "general date") & _
                  String.Format(tShellAndWait.dTerminated, "general date") & _
                 ", Forced Termination")

@@ -186,6 +186,8 @@ Public Module modPicture
         gr = Graphics.FromImage(bmpNewImage)
         gr.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
         gr.DrawImage(bmpPixelExpanded, rectScaledSource, rectDest, System.Drawing.GraphicsUnit.Pixel)
+        gr.Dispose()
+        bmpPixelExpanded.Dispose()
 
         Return bmpNewImage
     End Function
@@ -202,6 +204,7 @@ Public Module modPicture
 
         gr = Graphics.FromImage(bmpDest)
         gr.DrawImage(pbmpSource, prectDest, prectSource, GraphicsUnit.Pixel)
+        gr.Dispose()
 
         Return bmpDest
     End Function
