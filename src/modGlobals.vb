@@ -115,11 +115,11 @@ Public Module modGlobals
         Do
 
             'Look for a series (3 or greater) of the same byte
-            If llngPointer + 2 < plbytUnCompressed.Count() Then
+            If llngPointer < plbytUnCompressed.Count() Then
 
                 ' Only three or more equal bytes are packed as a run. Two bytes of output then
-                ' replace at least three.
-                If plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 1) And plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 2) Then
+                ' replace at least three; a tail shorter than three goes out as a literal block.
+                If llngPointer + 2 < plbytUnCompressed.Count() AndAlso (plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 1) And plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 2)) Then
 
                     lbytByteToRepeat = plbytUnCompressed(llngPointer)
                     llngIngoreSeriesCount = 0
@@ -167,15 +167,6 @@ Public Module modGlobals
                     llngPointer = llngSeriesStartPointer
 
                 End If
-
-            Else
-
-                'Fewer than three bytes are left: they go out as one last literal block
-                If llngPointer < plbytUnCompressed.Count() Then CompressKonamiRLE.Add(CByte(&H80 Or (plbytUnCompressed.Count() - llngPointer)))
-                For lintIndex = llngPointer To plbytUnCompressed.Count() - 1
-                    CompressKonamiRLE.Add(plbytUnCompressed(lintIndex))
-                Next
-                llngPointer = plbytUnCompressed.Count()
 
             End If
 
