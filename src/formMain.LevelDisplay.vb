@@ -327,7 +327,6 @@ Partial Public Class formMain
     ''' </summary>
     Private Sub LoadObjectsToLevel()
         Dim bmpObject, bmpObjectTiles As Bitmap
-        Dim bolSpawnsAtBottom As Boolean
         Dim intObjectX, intObjectY As Integer
         Dim intIndex, intIndex2 As Integer ' counters to I can have 2 loops in one
 

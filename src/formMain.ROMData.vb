@@ -4,8 +4,6 @@ Imports System.IO
 Partial Public Class formMain
     Inherits System.Windows.Forms.Form
 
-    Private d As Integer
-
     ''' <summary>
     ''' Shows the current level's palettes. Buttons are found by name prefix plus a two-digit hex
     ''' index, e.g. index 10 gives "picBG0A". A missing name returns Nothing and the line throws.
@@ -14,10 +12,7 @@ Partial Public Class formMain
     Private Sub UpdatePalette()
 
         Dim intTileColorIndex As Integer
-        Dim intBackgroundPaletteColorIndex As Integer
-        Dim intSpritePaletteColorIndex As Integer
         Dim intHelipadPaletteColorIndex As Integer
-        Dim intHelipadIndex As Integer
         Dim intF2BackgroundPaletteColorIndex As Integer
         Dim intF2SpritePaletteColorIndex As Integer
 
@@ -70,7 +65,6 @@ Partial Public Class formMain
 
         Dim bytTile As Byte
         Dim bytLargeTileColor As Byte
-        Dim bytColorIndex As Byte
         Dim bytBackgroundHalfColor As Byte
         Dim bytSpriteHalfColor As Byte
         Dim bytTileCalcAddress As Integer
@@ -191,7 +185,6 @@ Partial Public Class formMain
 
         Dim bytTile As Byte
         Dim bytLargeTileColor As Byte
-        Dim bytColorIndex As Byte
         Dim bytBackgroundHalfColor As Byte
         Dim bytSpriteHalfColor As Byte
         Dim bytTileCalcAddress As Integer
@@ -280,7 +273,6 @@ Partial Public Class formMain
         Dim intCalcScreen As Integer
         Dim intScreenByteCount As Integer
         Dim intScreenValue As Integer
-        Dim intSpawnAtBottom As Integer
 
         ' The scratch arrays get the same length as each level's object list. gaObjects must hold
         ' at least six levels, since indices 0-5 are fixed here.
@@ -423,9 +415,6 @@ Partial Public Class formMain
     ''' uses the same offsets, so the two must change together.
     ''' </summary>
     Private Sub ReadLevelPaletteData()
-        Dim intBackgroundPaletteColorIndex As Integer
-        Dim intSpritePaletteColorIndex As Integer
-        Dim intHelipadPaletteColorIndex As Integer
         Dim intHelipadIndex As Integer
         Dim intF2BackgroundPaletteColorIndex As Integer
         Dim intF2SpritePaletteColorIndex As Integer
@@ -489,11 +478,6 @@ Partial Public Class formMain
 
     Private Sub WritePaletteData()
 
-        Dim intPaletteColorIndex As Integer
-        Dim intBackgroundPaletteColorIndex As Integer
-        Dim intSpritePaletteColorIndex As Integer
-        Dim intHelipadPaletteColorIndex As Integer
-        Dim intHelipadIndex As Integer
         Dim intF2BackgroundPaletteColorIndex As Integer
         Dim intF2SpritePaletteColorIndex As Integer
         Dim intLevelIndex As Integer
