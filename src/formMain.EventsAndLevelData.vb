@@ -15,9 +15,9 @@ Partial Public Class formMain
 
         If e.Delta < 0 Then
             'scroll down
-            pnlLevel.AutoScrollPosition = New Point(pnlLevel.AutoScrollPosition.X, CInt(Math.Min(pnlLevel.VerticalScroll.Maximum, pnlLevel.VerticalScroll.Value + 256)))
+            pnlLevel.AutoScrollPosition = New Point(pnlLevel.AutoScrollPosition.X, Math.Min(pnlLevel.VerticalScroll.Maximum, pnlLevel.VerticalScroll.Value + 256))
         Else
-            pnlLevel.AutoScrollPosition = New Point(pnlLevel.AutoScrollPosition.X, CInt(Math.Max(pnlLevel.VerticalScroll.Value - 256, pnlLevel.VerticalScroll.Minimum)))
+            pnlLevel.AutoScrollPosition = New Point(pnlLevel.AutoScrollPosition.X, Math.Max(pnlLevel.VerticalScroll.Value - 256, pnlLevel.VerticalScroll.Minimum))
         End If
 
 
@@ -34,32 +34,27 @@ Partial Public Class formMain
 
 
     ''' <summary>
-    ''' Keys values combine a key code with modifier flags (Shift = 65536), so 65573..65576 are
-    ''' Shift+Left/Up/Right/Down; they are mapped to plain arrows that move 8 units instead of 1.
+    ''' Shift+Left/Up/Right/Down are mapped to plain arrows that move 8 units instead of 1.
     ''' </summary>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        Dim key As Integer = CInt(keyData), factor As Integer = 1
+        Dim key As Keys = keyData, factor As Integer = 1
         Dim parts() As String
-        If key = 65573 Then
-            key = 37 : factor = 8
-        ElseIf key = 65574 Then
-            key = 38 : factor = 8
-        ElseIf key = 65575 Then
-            key = 39 : factor = 8
-        ElseIf key = 65576 Then
-            key = 40 : factor = 8
+        If key = (Keys.Shift Or Keys.Left) Then
+            key = Keys.Left : factor = 8
+        ElseIf key = (Keys.Shift Or Keys.Up) Then
+            key = Keys.Up : factor = 8
+        ElseIf key = (Keys.Shift Or Keys.Right) Then
+            key = Keys.Right : factor = 8
+        ElseIf key = (Keys.Shift Or Keys.Down) Then
+            key = Keys.Down : factor = 8
         End If
 
-        ' Ctrl adds 131072 and Ctrl+Shift adds 196608: 131151 is Ctrl+O, 131155 is Ctrl+S and
-        ' 196691 is Ctrl+Shift+S. The base handler still runs afterwards for every key.
-        If key = 131151 Then
-            'Ctrl+O
+        ' The base handler still runs afterwards for every key.
+        If key = (Keys.Control Or Keys.O) Then
             OpenROM()
-        ElseIf key = 131155 Then
-            'Ctrl+S
+        ElseIf key = (Keys.Control Or Keys.S) Then
             SaveROM()
-        ElseIf key = 196691 Then
-            'Ctrl+Shift+S
+        ElseIf key = (Keys.Control Or Keys.Shift Or Keys.S) Then
             SaveROMAs()
         ElseIf key = Keys.Left Or key = Keys.Up Or key = Keys.Right Or key = Keys.Down Then
             ' The Tag is "KIND,index". For an object, the index selects the entry in the current
@@ -74,32 +69,32 @@ Partial Public Class formMain
                     ' 4 + 3*16 = 52. Redrawing that tile erases the object at its old spot.
                     lngTile = CInt(Int(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X / 8))
                     lngTile = CInt(lngTile + Int(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y / 32) * 16)
-                    LoadLevel(CInt(lngTile))
+                    LoadLevel(lngTile)
                     'verify if the level has space for the object to be moved to
                     If key = Keys.Left Then
-                        If isPlacementOK(CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X - factor)), gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X = CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X - factor))
+                        If isPlacementOK(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X - factor), gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X = Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X - factor)
                         End If
                     ElseIf key = Keys.Up Then
                         ' Up raises Y because Y is measured from the bottom. If the target spot is
                         ' refused, one more try is made 17 units further, which lets the object
                         ' hop past a blocked strip.
-                        If isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, CInt(Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor))) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = CInt(Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor))
-                        ElseIf isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, CInt(Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor + 17))) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = CInt(Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor + 17))
+                        If isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor)) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor)
+                        ElseIf isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor + 17)) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = Math.Min(picLevel.Height, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y + factor + 17)
                         End If
                     ElseIf key = Keys.Right Then
                         ' 127 is the largest X, matching the 7 bits left once the spawn flag is
                         ' taken from the stored byte.
-                        If isPlacementOK(CInt(Math.Min(127, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X + factor)), gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X = CInt(Math.Min(127, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X + factor))
+                        If isPlacementOK(Math.Min(127, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X + factor), gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X = Math.Min(127, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X + factor)
                         End If
                     ElseIf key = Keys.Down Then
-                        If isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor))) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor))
-                        ElseIf isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor - 17))) Then
-                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = CInt(Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor - 17))
+                        If isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor)) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor)
+                        ElseIf isPlacementOK(gaObjects(gintLevel).LevelObjects(CInt(parts(1))).X, Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor - 17)) Then
+                            gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y = Math.Max(0, gaObjects(gintLevel).LevelObjects(CInt(parts(1))).Y - factor - 17)
                         End If
                     End If
 
@@ -391,7 +386,7 @@ Partial Public Class formMain
             For intScreen As Integer = 0 To intObjectsPerScreen
                 ' Each screen has a two-byte little-endian pointer plus &H10010. Example: bytes 34
                 ' 12 give &H1234 + &H10010 = &H11244.
-                lngObjectIndex = CInt(mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + intScreen * 2) + mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + (intScreen * 2 + 1)) * 256 + &H10010)
+                lngObjectIndex = mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + intScreen * 2) + mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + (intScreen * 2 + 1)) * 256 + &H10010
                 ' A screen's object list ends at &HEF. It must be present, or the loop runs on
                 ' through unrelated bytes.
                 Do Until mabytFileData(lngObjectIndex) = &HEF
@@ -436,11 +431,11 @@ Partial Public Class formMain
             ' &HFF.
             While mabytFileData(CInt(lngNewOffset)) <> &HFF
                 byt = mabytFileData(CInt(lngNewOffset))
-                intLength = CInt(mabytFileData(CInt(lngNewOffset + 1)) + mabytFileData(CInt(lngNewOffset + 2)) * 256)
+                intLength = mabytFileData(CInt(lngNewOffset + 1)) + mabytFileData(CInt(lngNewOffset + 2)) * 256
                 lngNewOffset += 3
                 ' File offset = (address - &H8000) + bank*16384 + 16. Example: bank 2 and address
                 ' &H8100 give &H100 + &H8000 + &H10 = &H8110.
-                llngOffset = CInt(intLength - &H8000) + 16384 * byt + 16
+                llngOffset = (intLength - &H8000) + 16384 * byt + 16
                 ReDim abytCompressedData(CInt(UBound(mabytFileData) - llngOffset))
                 ' The two bytes at the offset are skipped. Everything to the end of the file is
                 ' handed to the decompressor, and each record's output is appended in order.

@@ -111,8 +111,8 @@ Partial Public Class formMain
     End Sub
 
     Private Sub ResetObjectDisplayXY()
-        lblObjectX.Text = CInt(0)
-        lblObjectY.Text = CInt(0)
+        lblObjectX.Text = "0"
+        lblObjectY.Text = "0"
         lblOddY.Visible = False
         lblSpawnsAtBottom.Visible = False
     End Sub
@@ -230,8 +230,8 @@ Partial Public Class formMain
 
         ' Screen numbers 0 to F in hex; the change handlers parse the text back.
         For intIndex As Integer = 0 To 15
-            cmbHelipadScreenStart.Items.Add(Hex(intIndex).ToString.PadLeft(4, " "c))
-            cmbHelipadScreenEnd.Items.Add(Hex(intIndex).ToString.PadLeft(4, " "c))
+            cmbHelipadScreenStart.Items.Add(Hex(intIndex).PadLeft(4, " "c))
+            cmbHelipadScreenEnd.Items.Add(Hex(intIndex).PadLeft(4, " "c))
         Next
     End Sub
 

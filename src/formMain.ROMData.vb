@@ -468,7 +468,7 @@ Partial Public Class formMain
                 ' Hides buttons 4-15, 20-31 and 36-47, which have no colour in the four-per-group
                 ' layout.
                 If intHelipadIndex Mod 16 > 3 Then
-                    grpPalette.Controls("picHeli" & CStr(Hex(intHelipadIndex)).PadLeft(2, "0")).Hide()
+                    grpPalette.Controls("picHeli" & Hex(intHelipadIndex).PadLeft(2, "0")).Hide()
                 End If
             Next
         End If

@@ -86,7 +86,7 @@ Public Module modPicture
     End Function
 
     Public Function ResizeImage(ByVal pbmp As System.Drawing.Bitmap, ByVal pintNewWidth As Integer, ByVal pintNewHeight As Integer) As System.Drawing.Bitmap
-        Return New System.Drawing.Bitmap(pbmp, Convert.ToInt32(pintNewWidth), Convert.ToInt32(pintNewHeight))
+        Return New System.Drawing.Bitmap(pbmp, pintNewWidth, pintNewHeight)
     End Function
 
     ''' <summary>
@@ -111,7 +111,7 @@ Public Module modPicture
             End If
         End If
 
-        Return New System.Drawing.Bitmap(pbmp, Convert.ToInt32(CInt(sngWidth)), Convert.ToInt32(CInt(sngHeight)))
+        Return New System.Drawing.Bitmap(pbmp, CInt(sngWidth), CInt(sngHeight))
     End Function
 
     ''' <summary>
@@ -136,7 +136,7 @@ Public Module modPicture
             End If
         End If
 
-        Return New System.Drawing.Bitmap(pbmp, Convert.ToInt32(CInt(sngWidth)), Convert.ToInt32(CInt(sngHeight)))
+        Return New System.Drawing.Bitmap(pbmp, CInt(sngWidth), CInt(sngHeight))
     End Function
 
     ''' <summary>
