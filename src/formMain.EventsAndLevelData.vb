@@ -338,15 +338,15 @@ Partial Public Class formMain
 #End Region
 
     Private Sub BuildContiguousLevelData()
-        Dim LngLevelOffset As Integer, lngLevelTileOffset As Long
+        Dim intLastPage As Integer, lngLevelTileOffset As Long
 
         ' Levels 1 to 5 have 12 pages of 128 bytes and level 6 has 14. Pages are read backwards
         ' from the header address, so page p lies p*128 bytes lower. Example: 12 pages are 1536
         ' tiles, which is 96 rows of 16.
         For lngLevel As Integer = 0 To 5
             lngLevelTileOffset = 0
-            LngLevelOffset = CInt(IIf(lngLevel = 5, 13, 11))
-            For Page As Integer = 0 To LngLevelOffset
+            intLastPage = CInt(IIf(lngLevel = 5, 13, 11))
+            For Page As Integer = 0 To intLastPage
                 For lngIndex As Integer = gacintLevelLargeTileDataHeaderAddress(lngLevel) To gacintLevelLargeTileDataHeaderAddress(lngLevel) + 127
                     maLevelData(lngLevel).LevelData(CInt(lngLevelTileOffset)) = mabytFileData(lngIndex - Page * 128)
                     lngLevelTileOffset = lngLevelTileOffset + 1
@@ -360,12 +360,12 @@ Partial Public Class formMain
     ''' descending page order.
     ''' </summary>
     Private Sub PackContiguousLevelDatatoROM()
-        Dim LngLevelOffset As Integer, lngLevelTileOffset As Long
+        Dim intLastPage As Integer, lngLevelTileOffset As Long
 
         For lngLevel As Integer = 0 To 5
             lngLevelTileOffset = 0
-            LngLevelOffset = CInt(IIf(lngLevel = 5, 13, 11))
-            For Page As Integer = 0 To LngLevelOffset
+            intLastPage = CInt(IIf(lngLevel = 5, 13, 11))
+            For Page As Integer = 0 To intLastPage
                 For lngIndex As Integer = gacintLevelLargeTileDataHeaderAddress(lngLevel) To gacintLevelLargeTileDataHeaderAddress(lngLevel) + 127
                     mabytFileData(lngIndex - Page * 128) = maLevelData(lngLevel).LevelData(CInt(lngLevelTileOffset))
                     lngLevelTileOffset = lngLevelTileOffset + 1
@@ -375,15 +375,15 @@ Partial Public Class formMain
     End Sub
 
     Private Sub BuildObjectData()
-        ' intObjectsPerScreen is the last screen index, not a count. It is raised to 13 for the
-        ' last level and is not reset, which holds only because level 6 comes last.
-        Dim intObjectsPerScreen As Integer = 11, lngObjectIndex, intNewObject, intScreenY As Integer
+        ' intLastScreen is raised to 13 for the last level and is not reset, which holds only
+        ' because level 6 comes last.
+        Dim intLastScreen As Integer = 11, lngObjectIndex, intNewObject, intScreenY As Integer
 
 
         For lngLevel As Integer = 0 To 5
-            If lngLevel = 5 Then intObjectsPerScreen = 13
+            If lngLevel = 5 Then intLastScreen = 13
             intScreenY = 0
-            For intScreen As Integer = 0 To intObjectsPerScreen
+            For intScreen As Integer = 0 To intLastScreen
                 ' Each screen has a two-byte little-endian pointer plus &H10010. Example: bytes 34
                 ' 12 give &H1234 + &H10010 = &H11244.
                 lngObjectIndex = mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + intScreen * 2) + mabytFileData(gacintLevelScreenHeaderStartAddress(lngLevel) + (intScreen * 2 + 1)) * 256 + &H10010
@@ -421,7 +421,7 @@ Partial Public Class formMain
 
     End Sub
     Private Sub BuildPatternTables()
-        Dim lngNewOffset As Long, intLength As Integer, byt As Byte, abytCompressedData() As Byte, llngOffset As Long
+        Dim lngNewOffset As Long, intAddress As Integer, byt As Byte, abytCompressedData() As Byte, llngOffset As Long
 
         'save the pattern table data
         For lngLevel As Integer = 0 To 5
@@ -431,11 +431,11 @@ Partial Public Class formMain
             ' &HFF.
             While mabytFileData(CInt(lngNewOffset)) <> &HFF
                 byt = mabytFileData(CInt(lngNewOffset))
-                intLength = mabytFileData(CInt(lngNewOffset + 1)) + mabytFileData(CInt(lngNewOffset + 2)) * 256
+                intAddress = mabytFileData(CInt(lngNewOffset + 1)) + mabytFileData(CInt(lngNewOffset + 2)) * 256
                 lngNewOffset += 3
                 ' File offset = (address - &H8000) + bank*16384 + 16. Example: bank 2 and address
                 ' &H8100 give &H100 + &H8000 + &H10 = &H8110.
-                llngOffset = (intLength - &H8000) + 16384 * byt + 16
+                llngOffset = (intAddress - &H8000) + 16384 * byt + 16
                 ReDim abytCompressedData(CInt(UBound(mabytFileData) - llngOffset))
                 ' The two bytes at the offset are skipped. Everything to the end of the file is
                 ' handed to the decompressor, and each record's output is appended in order.

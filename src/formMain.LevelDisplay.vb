@@ -68,7 +68,7 @@ Partial Public Class formMain
         picPalette(sender, "F2BG")
     End Sub
 
-    Private Sub picF2Sprite00_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picF2Sprite01.Click, picF2Sprite02.Click, picF2Sprite03.Click, picF2Sprite04.Click, picF2Sprite05.Click, picF2Sprite06.Click, picF2Sprite07.Click, picF2Sprite08.Click, picF2Sprite09.Click, picF2Sprite0A.Click, picF2Sprite0B.Click, picF2Sprite0C.Click, picF2Sprite0D.Click, picF2Sprite0E.Click, picF2Sprite0F.Click, picF2Sprite00.Click
+    Private Sub picF2Sprite_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picF2Sprite01.Click, picF2Sprite02.Click, picF2Sprite03.Click, picF2Sprite04.Click, picF2Sprite05.Click, picF2Sprite06.Click, picF2Sprite07.Click, picF2Sprite08.Click, picF2Sprite09.Click, picF2Sprite0A.Click, picF2Sprite0B.Click, picF2Sprite0C.Click, picF2Sprite0D.Click, picF2Sprite0E.Click, picF2Sprite0F.Click, picF2Sprite00.Click
         picPalette(sender, "F2Sprite")
     End Sub
 
@@ -328,7 +328,7 @@ Partial Public Class formMain
     Private Sub LoadObjectsToLevel()
         Dim bmpObject, bmpObjectTiles As Bitmap
         Dim intObjectX, intObjectY As Integer
-        Dim intIndex, intIndex2 As Integer ' counters to I can have 2 loops in one
+        Dim intIndex, intConversionIndex As Integer
 
         intObjectY = 0
         Select Case gintLevel
@@ -342,13 +342,11 @@ Partial Public Class formMain
 
         With gaObjects(gintLevel) ' loading objects & their offset to level
             For intIndex = 0 To UBound(.LevelObjects)
-                intIndex2 = 0
-
-                intIndex2 = FindObjectInConversionTable(.LevelObjects(intIndex).ObjectValue)
+                intConversionIndex = FindObjectInConversionTable(.LevelObjects(intIndex).ObjectValue)
 
                 ' The object's row in the stage sheet comes from its conversion-table slot;
                 ' unmatched values fall back to slot 0.
-                bmpObjectTiles = ImageSubset(bmpObject, New Rectangle(0, 0, 32, 32), New Rectangle(0, (intIndex2) * 32, 32, 32))
+                bmpObjectTiles = ImageSubset(bmpObject, New Rectangle(0, 0, 32, 32), New Rectangle(0, intConversionIndex * 32, 32, 32))
                 mgfxObject.DrawImage(bmpObjectTiles, New Point(intObjectX * 32, intObjectY * 32))
 
 
@@ -358,7 +356,7 @@ Partial Public Class formMain
                 ' X is stored in 4-pixel units and Y in pixels up from the bottom; e.g. X 40, Y
                 ' 100 with zero offset draws at (144, Height - 132), the -16 centring the 32-pixel
                 ' image on X.
-                mgfxLevel.DrawImage(bmpObjectTiles, New Point((.LevelObjects(intIndex).X + .Offset(intIndex2).X) * 4 - 16, picLevel.Height - .LevelObjects(intIndex).Y - 32 + .Offset(intIndex2).Y))
+                mgfxLevel.DrawImage(bmpObjectTiles, New Point((.LevelObjects(intIndex).X + .Offset(intConversionIndex).X) * 4 - 16, picLevel.Height - .LevelObjects(intIndex).Y - 32 + .Offset(intConversionIndex).Y))
                 bmpObjectTiles.Dispose()
                 intObjectX += 1
 

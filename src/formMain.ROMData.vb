@@ -63,14 +63,14 @@ Partial Public Class formMain
     Private Sub BuildLevelLargeTiles()
         ' Loads and draws the 256 tiles in the level
 
-        Dim bytTile As Byte
+        Dim bytColorNumber As Byte
         Dim bytLargeTileColor As Byte
         Dim bytBackgroundHalfColor As Byte
         Dim bytSpriteHalfColor As Byte
-        Dim bytTileCalcAddress As Integer
-        Dim bytLargeTileCalcAddress As Long
+        Dim intPatternAddress As Integer
+        Dim lngTableLevel As Long
         Dim longImageIndex As Long
-        Dim intLargeTileCalcAddress As Integer
+        Dim intLargeTileIndexOffset As Integer
 
         Dim NewBitmap As New Bitmap(256, 608)
         Dim intTileBlockColumn As Integer
@@ -95,17 +95,17 @@ Partial Public Class formMain
                         ' sends columns 0-3 to index 0, and column 4, block row 0 reads this
                         ' level's first definition byte (64 - 64 = 0).
                         If intTileBlockColumn < mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) Then
-                            bytLargeTileCalcAddress = 0
-                            intLargeTileCalcAddress = 0
+                            lngTableLevel = 0
+                            intLargeTileIndexOffset = 0
 
                         Else
-                            bytLargeTileCalcAddress = gintLevel
-                            intLargeTileCalcAddress = mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) * 16
+                            lngTableLevel = gintLevel
+                            intLargeTileIndexOffset = mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) * 16
                         End If
 
                     Else
-                        bytLargeTileCalcAddress = gintLevel
-                        intLargeTileCalcAddress = 0
+                        lngTableLevel = gintLevel
+                        intLargeTileIndexOffset = 0
 
                     End If
                     For intTilePixelColumn = 0 To 7
@@ -122,23 +122,23 @@ Partial Public Class formMain
                         ' Each 8x8 tile takes 16 bytes in the pattern table. Bytes 0-7 hold the
                         ' low bit of each pixel row and bytes 8-15 the high bit, so the definition
                         ' byte is multiplied by 16.
-                        bytTileCalcAddress = mabytFileData(gacintLevelLargeTileDefinitionAddress(bytLargeTileCalcAddress) + longImageIndex - intLargeTileCalcAddress) * 16
+                        intPatternAddress = mabytFileData(gacintLevelLargeTileDefinitionAddress(lngTableLevel) + longImageIndex - intLargeTileIndexOffset) * 16
 
                         ' Large tiles flagged in mabolF2Tiles take their patterns from the F2
                         ' pattern table, using the same index.
                         If mabolF2Tiles(gintLevel, intTileBlockColumn) Then
                             ' Bit 7 of a row byte is the leftmost pixel, hence the mask 2^(7 -
                             ' pixel column).
-                            bytBackgroundHalfColor = maF2PatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
-                            bytSpriteHalfColor = maF2PatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
+                            bytBackgroundHalfColor = maF2PatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
+                            bytSpriteHalfColor = maF2PatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
                         Else
-                            bytBackgroundHalfColor = maPatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
-                            bytSpriteHalfColor = maPatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
+                            bytBackgroundHalfColor = maPatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
+                            bytSpriteHalfColor = maPatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
                         End If
 
 
                         ' The two bits give a colour number 0-3 within the chosen sub-palette.
-                        bytTile = IIf(bytBackgroundHalfColor = 0, 0, 1) + IIf(bytSpriteHalfColor = 0, 0, 2)
+                        bytColorNumber = IIf(bytBackgroundHalfColor = 0, 0, 1) + IIf(bytSpriteHalfColor = 0, 0, 2)
                         ' One palette byte per large tile holds four 2-bit sub-palette numbers,
                         ' one per quarter. Example: &HB4 gives 2 for rows 2,3,6,7, 3 for rows
                         ' 0,1,4,5, 1 for rows 10,11,14,15 and 0 for rows 8,9,12,13.
@@ -155,7 +155,7 @@ Partial Public Class formMain
                         ' The colour entry is sub-palette * 4 + colour number, always in 0-15, so
                         ' only the background half of PaletteData is used. Example: sub-palette 2,
                         ' colour 3 reads entry 11.
-                        NewBitmap.SetPixel(intColumn, intRow, NEStoRGB((maPaletteData(gintLevel).PaletteData(bytTile + bytLargeTileColor * 4))))
+                        NewBitmap.SetPixel(intColumn, intRow, NEStoRGB((maPaletteData(gintLevel).PaletteData(bytColorNumber + bytLargeTileColor * 4))))
                     Next intTilePixelColumn
                 Next intTilePixelRow
                 ' The index advances once per block row, so each large tile uses 16 consecutive
@@ -183,14 +183,14 @@ Partial Public Class formMain
     ''' </summary>
     Private Sub BuildObjectImages()
 
-        Dim bytTile As Byte
+        Dim bytColorNumber As Byte
         Dim bytLargeTileColor As Byte
         Dim bytBackgroundHalfColor As Byte
         Dim bytSpriteHalfColor As Byte
-        Dim bytTileCalcAddress As Integer
-        Dim bytLargeTileCalcAddress As Long
+        Dim intPatternAddress As Integer
+        Dim lngTableLevel As Long
         Dim longImageIndex As Long
-        Dim intLargeTileCalcAddress As Integer
+        Dim intLargeTileIndexOffset As Integer
 
         Dim NewBitmap As New Bitmap(256, 608)
         Dim intTileBlockColumn As Integer
@@ -212,27 +212,27 @@ Partial Public Class formMain
 
                     If mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) <> 0 Then
                         If intTileBlockColumn < mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) Then
-                            bytLargeTileCalcAddress = 0
-                            intLargeTileCalcAddress = 0
+                            lngTableLevel = 0
+                            intLargeTileIndexOffset = 0
 
                         Else
-                            bytLargeTileCalcAddress = gintLevel
-                            intLargeTileCalcAddress = mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) * 16
+                            lngTableLevel = gintLevel
+                            intLargeTileIndexOffset = mabytFileData(gacintLevelLargeTileOffsetAddress(gintLevel)) * 16
                         End If
 
                     Else
-                        bytLargeTileCalcAddress = gintLevel
-                        intLargeTileCalcAddress = 0
+                        lngTableLevel = gintLevel
+                        intLargeTileIndexOffset = 0
 
                     End If
                     For intTilePixelColumn = 0 To 7
                         intColumn = (intTileBlockColumn Mod 8) * 32 + (intTileBlockRow Mod 4) * 8 + intTilePixelColumn
                         intRow = Int(intTileBlockColumn / 8) * 32 + Int((15 - intTileBlockRow) / 4) * 8 + intTilePixelRow
 
-                        bytTileCalcAddress = mabytFileData(gacintLevelLargeTileDefinitionAddress(bytLargeTileCalcAddress) + longImageIndex - intLargeTileCalcAddress) * 16
-                        bytBackgroundHalfColor = maPatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
-                        bytSpriteHalfColor = maPatternTable(bytLargeTileCalcAddress).PatternTableData(bytTileCalcAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
-                        bytTile = IIf(bytBackgroundHalfColor = 0, 0, 1) + IIf(bytSpriteHalfColor = 0, 0, 2)
+                        intPatternAddress = mabytFileData(gacintLevelLargeTileDefinitionAddress(lngTableLevel) + longImageIndex - intLargeTileIndexOffset) * 16
+                        bytBackgroundHalfColor = maPatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow) And Pow(2, (7 - intTilePixelColumn))
+                        bytSpriteHalfColor = maPatternTable(lngTableLevel).PatternTableData(intPatternAddress + intTilePixelRow + 8) And Pow(2, (7 - intTilePixelColumn))
+                        bytColorNumber = IIf(bytBackgroundHalfColor = 0, 0, 1) + IIf(bytSpriteHalfColor = 0, 0, 2)
                         Select Case intTileBlockRow
                             Case 2, 3, 6, 7
                                 bytLargeTileColor = (mabytFileData(gacintLevelLargeTilePaletteAddress(gintLevel) + intTileBlockColumn) And &HC0) / 64
@@ -243,7 +243,7 @@ Partial Public Class formMain
                             Case 8, 9, 12, 13
                                 bytLargeTileColor = mabytFileData(gacintLevelLargeTilePaletteAddress(gintLevel) + intTileBlockColumn) And &H3
                         End Select
-                        NewBitmap.SetPixel(intColumn, intRow, NEStoRGB((maPaletteData(gintLevel).PaletteData(bytTile + bytLargeTileColor * 4))))
+                        NewBitmap.SetPixel(intColumn, intRow, NEStoRGB((maPaletteData(gintLevel).PaletteData(bytColorNumber + bytLargeTileColor * 4))))
                     Next intTilePixelColumn
                 Next intTilePixelRow
                 longImageIndex = longImageIndex + 1
@@ -270,7 +270,7 @@ Partial Public Class formMain
         Dim intLowYIndex As Integer
         Dim newObject(UBound(gaObjects)) As LevelObjectStruct
 
-        Dim intCalcScreen As Integer
+        Dim intWriteAddress As Integer
         Dim intScreenByteCount As Integer
         Dim intScreenValue As Integer
 
@@ -323,7 +323,7 @@ Partial Public Class formMain
 
             ' Each level's object stream is written from its header address, one byte after
             ' another with no gaps.
-            intCalcScreen = gacintLevelObjectDataHeaderAddress(intLevelIndex)
+            intWriteAddress = gacintLevelObjectDataHeaderAddress(intLevelIndex)
 
             For intObjectIndex = 0 To UBound(gaObjects(intLevelIndex).LevelObjects)
                 ' Objects are stored per 256-unit screen of Y. This loop moves the screen base up
@@ -334,8 +334,8 @@ Partial Public Class formMain
                     intScreenValue += 256
                     ' The very first object of level 0 writes no terminator or header.
                     If ((intLevelIndex = 0) And (intObjectIndex = 0)) = False Then   'ie. Screen 0; Object 0
-                        mabytFileData(intCalcScreen) = &HEF
-                        intCalcScreen = intCalcScreen + 1
+                        mabytFileData(intWriteAddress) = &HEF
+                        intWriteAddress = intWriteAddress + 1
                         ' The next screen's address is the previous screen's address, plus the
                         ' bytes written for that screen, plus 1 for the &HEF just stored. Example:
                         ' previous header &H8010 with three 3-byte objects gives &H8010 + 9 + 1 =
@@ -349,39 +349,39 @@ Partial Public Class formMain
                         intScreenByteCount = 0
                     End If
                     If intLevelIndex = 0 And intObjectIndex <> 0 Then
-                        mabytFileData(gacintLevelScreenHeaderStartAddress(0)) = (intCalcScreen - 1 - 16) And &HFF
-                        mabytFileData(gacintLevelScreenHeaderStartAddress(0) + 1) = (intCalcScreen - 1 - 16 And &HFF00) / 256
+                        mabytFileData(gacintLevelScreenHeaderStartAddress(0)) = (intWriteAddress - 1 - 16) And &HFF
+                        mabytFileData(gacintLevelScreenHeaderStartAddress(0) + 1) = (intWriteAddress - 1 - 16 And &HFF00) / 256
                     End If
                 Loop
                 ' Special objects take two bytes (value, then Y within the screen) and have no X.
                 ' Other objects take three (Y, X with flag, value). The byte count must match what
                 ' was written, because the next header address is derived from it.
                 If isSpecialObject(gaObjects(intLevelIndex).LevelObjects(intObjectIndex).ObjectValue) Then
-                    mabytFileData(intCalcScreen) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).ObjectValue
-                    mabytFileData(intCalcScreen + 1) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).Y - intScreenValue
-                    intCalcScreen = intCalcScreen + 2
+                    mabytFileData(intWriteAddress) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).ObjectValue
+                    mabytFileData(intWriteAddress + 1) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).Y - intScreenValue
+                    intWriteAddress = intWriteAddress + 2
                     intScreenByteCount += 2
                 Else
-                    mabytFileData(intCalcScreen) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).Y - intScreenValue
+                    mabytFileData(intWriteAddress) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).Y - intScreenValue
                     ' Bit 7 of the X byte carries SpawnAtBottom, so X must stay below &H80. A
                     ' larger X would change the flag or go over 255 and not fit in the byte.
-                    mabytFileData(intCalcScreen + 1) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).X + IIf(gaObjects(intLevelIndex).LevelObjects(intObjectIndex).SpawnAtBottom, &H80, 0)
-                    mabytFileData(intCalcScreen + 2) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).ObjectValue
-                    intCalcScreen = intCalcScreen + 3
+                    mabytFileData(intWriteAddress + 1) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).X + IIf(gaObjects(intLevelIndex).LevelObjects(intObjectIndex).SpawnAtBottom, &H80, 0)
+                    mabytFileData(intWriteAddress + 2) = gaObjects(intLevelIndex).LevelObjects(intObjectIndex).ObjectValue
+                    intWriteAddress = intWriteAddress + 3
                     intScreenByteCount += 3
                 End If
             Next
 
             ' The last list ends with &HEF too, and every screen above it gets an empty list.
             For intScreen As Integer = intScreenValue / 256 + 1 To IIf(intLevelIndex = 5, 13, 11)
-                mabytFileData(intCalcScreen) = &HEF
-                intCalcScreen = intCalcScreen + 1
+                mabytFileData(intWriteAddress) = &HEF
+                intWriteAddress = intWriteAddress + 1
                 maintScreenHeaderAddressData(intLevelIndex, intScreen) = maintScreenHeaderAddressData(intLevelIndex, intScreen - 1) + intScreenByteCount + 1
                 mabytFileData(gacintLevelScreenHeaderStartAddress(intLevelIndex) + intScreen * 2) = maintScreenHeaderAddressData(intLevelIndex, intScreen) And &HFF
                 mabytFileData(gacintLevelScreenHeaderStartAddress(intLevelIndex) + intScreen * 2 + 1) = (maintScreenHeaderAddressData(intLevelIndex, intScreen) And &HFF00) / 256
                 intScreenByteCount = 0
             Next
-            mabytFileData(intCalcScreen) = &HEF
+            mabytFileData(intWriteAddress) = &HEF
 
         Next intLevelIndex
     End Sub

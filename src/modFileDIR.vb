@@ -249,7 +249,7 @@ Public Module modFileDIR
     ''' are skipped, and names and values are not trimmed.
     ''' </summary>
     Public Function ReadINI(ByVal pstrFileName As String) As ClsError
-        Dim objFileData_ByteArray As ClsError
+        Dim objFileData As ClsError
         Dim strFileData As String 'As In-Memory file data
         Dim astrBracketSplit() As String 'Just split by bracket
         Dim astrBreaks() As String 'Split into lines
@@ -259,10 +259,10 @@ Public Module modFileDIR
         Dim lstINISections As New List(Of clsINISection)
 
 
-        objFileData_ByteArray = modFileDIR.GetAllFileData(pstrFileName, False)
+        objFileData = modFileDIR.GetAllFileData(pstrFileName, False)
 
-        If objFileData_ByteArray.HasError = False Then
-            strFileData = CStr(objFileData_ByteArray.ReturnData)
+        If objFileData.HasError = False Then
+            strFileData = CStr(objFileData.ReturnData)
 
             'Split into [ bracket section data
             astrBracketSplit = Split(strFileData, "[")
@@ -306,7 +306,7 @@ Public Module modFileDIR
                 Return New ClsError(True, Nothing, "INI File corrupt.  No sections found.")
             End If
         Else
-            Return New ClsError(True, objFileData_ByteArray.Exception, "Unable to read INI file.")
+            Return New ClsError(True, objFileData.Exception, "Unable to read INI file.")
         End If
     End Function
 

@@ -105,7 +105,7 @@ Public Module modGlobals
     Public Function CompressKonamiRLE(ByVal plbytUnCompressed As List(Of Byte)) As List(Of Byte)
 
         Dim llngPointer As Long = 0
-        Dim llngIngoreSeriesCount As Long
+        Dim llngBlockLength As Long
         Dim llngSeriesStartPointer As Long
         Dim lbytByteToRepeat As Byte
         Dim lintIndex As Integer
@@ -122,23 +122,23 @@ Public Module modGlobals
                 If llngPointer + 2 < plbytUnCompressed.Count() AndAlso (plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 1) And plbytUnCompressed(llngPointer) = plbytUnCompressed(llngPointer + 2)) Then
 
                     lbytByteToRepeat = plbytUnCompressed(llngPointer)
-                    llngIngoreSeriesCount = 0
+                    llngBlockLength = 0
 
                     ' Caps the run at 127 because the count must fit in 7 bits. For example, five
                     ' 07 bytes become 05 07.
-                    Do While llngPointer < plbytUnCompressed.Count() AndAlso plbytUnCompressed(llngPointer) = lbytByteToRepeat And llngIngoreSeriesCount < 127
+                    Do While llngPointer < plbytUnCompressed.Count() AndAlso plbytUnCompressed(llngPointer) = lbytByteToRepeat And llngBlockLength < 127
 
                         llngPointer += 1
-                        llngIngoreSeriesCount += 1
+                        llngBlockLength += 1
 
                     Loop
 
-                    CompressKonamiRLE.Add(CByte(llngIngoreSeriesCount))
+                    CompressKonamiRLE.Add(CByte(llngBlockLength))
                     CompressKonamiRLE.Add(lbytByteToRepeat)
 
                 Else
 
-                    llngIngoreSeriesCount = 0
+                    llngBlockLength = 0
                     llngSeriesStartPointer = llngPointer
 
                     ' The literal block ends where four equal bytes begin, at the end of the data, or
@@ -147,16 +147,16 @@ Public Module modGlobals
                                 (plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 1) Or _
                                 plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 2) Or _
                                 plbytUnCompressed(llngSeriesStartPointer) <> plbytUnCompressed(llngSeriesStartPointer + 3))) And _
-                                llngIngoreSeriesCount < 126
+                                llngBlockLength < 126
 
                         llngSeriesStartPointer += 1
-                        llngIngoreSeriesCount += 1
+                        llngBlockLength += 1
 
                     Loop
 
                     ' Setting &H80 marks the block as literal. For example, 3 bytes give control
                     ' byte &H83.
-                    CompressKonamiRLE.Add(CByte(&H80 Or llngIngoreSeriesCount))
+                    CompressKonamiRLE.Add(CByte(&H80 Or llngBlockLength))
 
                     For lintIndex = llngPointer To llngSeriesStartPointer - 1
 
