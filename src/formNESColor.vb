@@ -20,22 +20,18 @@ Public Class formNESColor
         grpSelection.Left = 315 : grpSelection.Top = 434
         btnOK.Left = 794 : btnOK.Top = 461
 
-        Dim z As Integer = 0
-
         ' The 64 cells fill the 16 by 4 table in the order they are added, so cell i shows colour
         ' i. Its name holds i as two hex digits, e.g. 10 gives "pic0A".
         For i As Integer = 0 To 63
             pic = New PictureBox
-            pic.Name = "pic" & Hex(z).PadLeft(2, "0")
+            pic.Name = "pic" & Hex(i).PadLeft(2, "0")
             pic.Margin = New Padding(8, 8, 8, 8)
             pic.Dock = DockStyle.Fill
-            pic.BackColor = NEStoRGB(z)
+            pic.BackColor = NEStoRGB(i)
 
             AddHandler pic.Click, AddressOf pic_Click
 
             tlpMain.Controls.Add(pic)
-
-            z += 1
         Next
     End Sub
 

@@ -45,18 +45,15 @@ Public Class formObject
     End Sub
 
     Private Sub picObject_MouseDown(sender As Object, e As MouseEventArgs) Handles picObject.MouseDown
-        Dim Y As Integer
-
-        Dim intX As Integer = e.X
-        Dim intY As Integer = e.Y
+        Dim intRow As Integer
 
         ' Rows are 32 pixels tall, e.g. e.Y = 70 gives row 2.
-        Y = Int(intY / 32)
+        intRow = Int(e.Y / 32)
 
-        bmpObject = ImageSubset(picObject.Image, New Rectangle(New Point(0, 0), New Point(32, 32)), New Rectangle(0, Y * 32, 32, 32))
+        bmpObject = ImageSubset(picObject.Image, New Rectangle(New Point(0, 0), New Point(32, 32)), New Rectangle(0, intRow * 32, 32, 32))
 
         ' ConversionTable needs an entry for every sheet row, in the same order.
-        intObjectValue = gaObjects(gintLevel).ConversionTable(Y).ObjectValue
+        intObjectValue = gaObjects(gintLevel).ConversionTable(intRow).ObjectValue
 
         Me.Close()
     End Sub
@@ -74,9 +71,9 @@ Public Class formObject
     End Sub
 
     Private Sub picObject_MouseMove(sender As Object, e As MouseEventArgs) Handles picObject.MouseMove
-        Dim Y As Integer = Int(e.Y / 32)
+        Dim intRow As Integer = Int(e.Y / 32)
 
         ' The tip is only reassigned when the mouse enters a row with a different name.
-        If tip.GetToolTip(picObject) <> gaObjects(gintLevel).ConversionTable(Y).Name Then tip.SetToolTip(picObject, gaObjects(gintLevel).ConversionTable(Y).Name)
+        If tip.GetToolTip(picObject) <> gaObjects(gintLevel).ConversionTable(intRow).Name Then tip.SetToolTip(picObject, gaObjects(gintLevel).ConversionTable(intRow).Name)
     End Sub
 End Class

@@ -146,8 +146,7 @@ Public Module modPicture
         'Expand to avoid sample omission
         Dim bmpPixelExpanded As New System.Drawing.Bitmap(pbmp.Width + 1, pbmp.Height + 1)
         Dim bmpNewImage As System.Drawing.Bitmap
-        Dim rectScaledSource As RectangleF, rectDest As RectangleF
-        Dim rectSource As Rectangle
+        Dim rectDest As RectangleF, rectSource As RectangleF
         Dim gr As System.Drawing.Graphics
 
         'Expand source data to avoid subsampling errors
@@ -176,16 +175,15 @@ Public Module modPicture
         bmpNewImage = New System.Drawing.Bitmap(Convert.ToInt32(bmpPixelExpanded.Width * psngZoom), Convert.ToInt32(bmpPixelExpanded.Height * psngZoom))
 
         rectSource = New Rectangle(0, 0, bmpPixelExpanded.Width, bmpPixelExpanded.Height)
-        rectDest = rectSource
 
-        ' Passed to DrawImage as the destination. The expanded image is drawn at zoom size, offset
-        ' up-left by zoom/2+1 pixels (3 at zoom 4).
-        rectScaledSource = New RectangleF(-((psngZoom / 2) + 1), -((psngZoom / 2) + 1), (bmpPixelExpanded.Width * psngZoom), (bmpPixelExpanded.Height * psngZoom))
+        ' The expanded image is drawn at zoom size, offset up-left by zoom/2+1 pixels (3 at zoom
+        ' 4).
+        rectDest = New RectangleF(-((psngZoom / 2) + 1), -((psngZoom / 2) + 1), (bmpPixelExpanded.Width * psngZoom), (bmpPixelExpanded.Height * psngZoom))
 
 
         gr = Graphics.FromImage(bmpNewImage)
         gr.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-        gr.DrawImage(bmpPixelExpanded, rectScaledSource, rectDest, System.Drawing.GraphicsUnit.Pixel)
+        gr.DrawImage(bmpPixelExpanded, rectDest, rectSource, System.Drawing.GraphicsUnit.Pixel)
         gr.Dispose()
         bmpPixelExpanded.Dispose()
 
