@@ -364,8 +364,7 @@ Module modAudio
         waveInReset(hWaveIn)
         waveInStop(hWaveIn)
 
-        ' The bound 1 equals NUM_BUFFERS - 1 and has to track that constant.
-        For i As Integer = 0 To 1
+        For i As Integer = 0 To NUM_BUFFERS - 1
             ' Each header is unprepared before its memory is freed, and the device is closed only
             ' after all buffers are released.
             waveInUnprepareHeader(hWaveIn, inhdr(i), Len(inhdr(i)))
